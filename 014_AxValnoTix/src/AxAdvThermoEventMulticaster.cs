@@ -1,0 +1,19 @@
+namespace AxValnoTix {
+    using System.Windows.Forms;
+    using System.Security.Permissions;
+    using System.Runtime.CompilerServices;
+    using System.Runtime.Versioning;
+    using ValnoTix;
+
+    /// <summary>
+    /// Implements the gauge's event interface on behalf of one AxAdvThermo wrapper.
+    /// </summary>
+    public class AxAdvThermoEventMulticaster : ValnoTix._IAdvThermoEvents  {
+
+        private AxAdvThermo parent;
+
+        public AxAdvThermoEventMulticaster(AxAdvThermo parent) {
+            this.parent = parent;
+        }
+    }
+}

@@ -1,0 +1,121 @@
+using System.Runtime.InteropServices;
+
+namespace ADVEDITLib {
+	using System.Runtime.InteropServices;
+
+
+    /// <summary>
+    /// No class interface is generated, so COM callers see this object only through
+    /// _IAdvNumEditEvents.
+    /// </summary>
+    [ClassInterfaceAttribute(ClassInterfaceType.None)]
+    public sealed class _IAdvNumEditEvents_SinkHelper : _IAdvNumEditEvents
+    {
+        public _IAdvNumEditEvents_MouseMoveEventHandler m_MouseMoveDelegate;
+        public _IAdvNumEditEvents_DblClickEventHandler m_DblClickDelegate;
+        public _IAdvNumEditEvents_ClickEventHandler m_ClickDelegate;
+        public _IAdvNumEditEvents_MouseUpEventHandler m_MouseUpDelegate;
+        public _IAdvNumEditEvents_MouseDownEventHandler m_MouseDownDelegate;
+        public _IAdvNumEditEvents_KeyUpEventHandler m_KeyUpDelegate;
+        public _IAdvNumEditEvents_KeyDownEventHandler m_KeyDownDelegate;
+        public _IAdvNumEditEvents_KeyPressEventHandler m_KeyPressDelegate;
+        public _IAdvNumEditEvents_IncDecButtonClickedEventHandler m_IncDecButtonClickedDelegate;
+        public _IAdvNumEditEvents_ErrorEventHandler m_ErrorDelegate;
+        public _IAdvNumEditEvents_ValueChangingEventHandler m_ValueChangingDelegate;
+        public _IAdvNumEditEvents_ValueChangedEventHandler m_ValueChangedDelegate;
+
+
+        /// <summary>
+        /// Starts at 0; this class never reads or changes it afterwards.
+        /// </summary>
+        public int m_dwCookie;
+
+        internal _IAdvNumEditEvents_SinkHelper()
+        {
+            m_dwCookie = 0;
+            m_MouseMoveDelegate = null;
+            m_DblClickDelegate = null;
+            m_ClickDelegate = null;
+            m_MouseUpDelegate = null;
+            m_MouseDownDelegate = null;
+            m_KeyUpDelegate = null;
+            m_KeyDownDelegate = null;
+            m_KeyPressDelegate = null;
+            m_IncDecButtonClickedDelegate = null;
+            m_ErrorDelegate = null;
+            m_ValueChangingDelegate = null;
+            m_ValueChangedDelegate = null;
+        }
+
+        public void MouseMove(short a, short b, int c, int d)
+        {
+            // Each event is dropped silently while its delegate field is null, which is the state
+            // the constructor leaves every field in.
+            if (m_MouseMoveDelegate != null)
+                m_MouseMoveDelegate( a, b, c, d);
+        }
+        public void DblClick()
+        {
+            if (m_DblClickDelegate != null)
+                m_DblClickDelegate();
+        }
+        public void Click()
+        {
+            if (m_ClickDelegate != null)
+                m_ClickDelegate();
+        }
+        public void MouseUp(short a, short b, int c, int d)
+        {
+            if (m_MouseUpDelegate != null)
+                m_MouseUpDelegate( a, b, c, d);
+        }
+        public void MouseDown(short a, short b, int c, int d)
+        {
+            if (m_MouseDownDelegate != null)
+                m_MouseDownDelegate( a, b, c, d);
+        }
+        public void KeyUp(short a, short b)
+        {
+            if (m_KeyUpDelegate != null)
+                m_KeyUpDelegate( a, b);
+        }
+        public void KeyDown(short a, short b)
+        {
+            if (m_KeyDownDelegate != null)
+                m_KeyDownDelegate( a, b);
+        }
+        public void KeyPress(short a)
+        {
+            if (m_KeyPressDelegate != null)
+                m_KeyPressDelegate( a);
+        }
+        public void IncDecButtonClicked(bool a)
+        {
+            if (m_IncDecButtonClickedDelegate != null)
+                m_IncDecButtonClickedDelegate( a);
+        }
+        public void Error(short a, string b)
+        {
+            if (m_ErrorDelegate != null)
+                m_ErrorDelegate( a, b);
+        }
+        /// <summary>
+        /// The three object arguments are passed by reference, so a handler that assigns to them
+        /// hands the new values back to the caller of this method.
+        /// </summary>
+        public void ValueChanging(ref object a, ref object b, ref object c, bool d)
+        {
+            if (m_ValueChangingDelegate != null)
+                m_ValueChangingDelegate(ref  a, ref  b, ref  c, d);
+        }
+        /// <summary>
+        /// Both object arguments are passed by reference as well, but the bool is passed by value,
+        /// so a handler cannot change it for the caller.
+        /// </summary>
+        public void ValueChanged(ref object a, ref object b, bool c)
+        {
+            if (m_ValueChangedDelegate != null)
+                m_ValueChangedDelegate(ref  a, ref  b, c);
+        }
+    }
+}

@@ -1,0 +1,11 @@
+namespace AdvGraphLib
+{
+    using System.Runtime.InteropServices;
+
+    /// <summary>
+    /// Mirrors plot mouse-down. The short plot index and the int point index must keep these
+    /// widths.
+    /// </summary>
+    [ComVisible(false), TypeLibType((short) 0x10)]
+    public delegate void _IAdvGraphEvents_PlotMouseMoveEventHandler(short button, short shift, [MarshalAs(UnmanagedType.Struct)] ref object xData, [MarshalAs(UnmanagedType.Struct)] ref object yData, short plotIndex, int pointIndex);
+}

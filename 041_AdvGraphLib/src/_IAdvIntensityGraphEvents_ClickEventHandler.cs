@@ -1,0 +1,10 @@
+namespace AdvGraphLib
+{
+    using System.Runtime.InteropServices;
+
+    /// <summary>
+    /// No arguments, so the click position is not reported. Use the mouse events when it is needed.
+    /// </summary>
+    [TypeLibType((short) 0x10), ComVisible(false)]
+    public delegate void _IAdvIntensityGraphEvents_ClickEventHandler();
+}

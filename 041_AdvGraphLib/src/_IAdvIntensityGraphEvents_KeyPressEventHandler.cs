@@ -1,0 +1,10 @@
+namespace AdvGraphLib
+{
+    using System.Runtime.InteropServices;
+
+    /// <summary>
+    /// Single 16-bit character code for the key pressed.
+    /// </summary>
+    [TypeLibType((short) 0x10), ComVisible(false)]
+    public delegate void _IAdvIntensityGraphEvents_KeyPressEventHandler(short keyAscii);
+}

@@ -1,0 +1,10 @@
+namespace AdvGraphLib
+{
+    using System.Runtime.InteropServices;
+
+    /// <summary>
+    /// Same arguments as KeyDown, sent when the key is released.
+    /// </summary>
+    [ComVisible(false), TypeLibType((short) 0x10)]
+    public delegate void _IAdvIntensityGraphEvents_KeyUpEventHandler(short keyCode, short shift);
+}
