@@ -898,5 +898,12 @@ namespace AxAdvDIOLib
             this.parent.RaiseOnOnDiInterrupt(this.parent, e);
             data = ((object)(e.data));
         }
+
+        /// <summary>
+        /// The wrapper offers no device-removed event, so this call has no handler to reach.
+        /// </summary>
+        public virtual void OnDeviceRemoved(int deviceNumber)
+        {
+        }
     }
 }

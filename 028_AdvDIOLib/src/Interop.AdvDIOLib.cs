@@ -10,19 +10,15 @@ namespace AdvDIOLib
   /// Delegate signatures mirror the interface methods, so a change to one needs the same change to
   /// the other.
   /// </summary>
-  [TypeLibType(((short)(16)))]
   [ComVisible(false)]
   public delegate void _IAdvDIOEvents_OnDeviceRemovedEventHandler(int deviceNumber);
   
-  [TypeLibType(((short)(16)))]
   [ComVisible(false)]
   public delegate void _IAdvDIOEvents_OnDiInterruptEventHandler(int channel, [MarshalAs(UnmanagedType.Struct)] ref object data, int scanStart, int scanCount);
   
-  [TypeLibType(((short)(16)))]
   [ComVisible(false)]
   public delegate void _IAdvDIOEvents_OnDiPatternMatchEventHandler(int port, [MarshalAs(UnmanagedType.Struct)] ref object data, int scanStart, int scanCount);
   
-  [TypeLibType(((short)(16)))]
   [ComVisible(false)]
   public delegate void _IAdvDIOEvents_OnDiStatusChangeEventHandler(int port, [MarshalAs(UnmanagedType.Struct)] ref object data, int scanStart, int scanCount);
   

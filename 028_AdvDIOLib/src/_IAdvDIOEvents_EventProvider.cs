@@ -309,7 +309,7 @@ namespace AdvDIOLib {
 
         public void Dispose()
         {
-            Finalize();
+            Cleanup();
             // Keeps the finalizer from running again once Dispose has done the cleanup.
             GC.SuppressFinalize(this);
         }
