@@ -31,6 +31,7 @@ namespace StandIn
         private readonly PortEvent[] patternMatch = new PortEvent[PortCount];
         private readonly PortEvent[] interrupt = new PortEvent[PortCount * ChannelsPerPort];
         private byte[] lastDi;
+        private long lastTick;
         private bool eventEnabled;
 
         /// <summary>One event source's settings: a port's (or, for interrupts, a channel's).</summary>
@@ -88,7 +89,8 @@ namespace StandIn
             set
             {
                 eventEnabled = value;
-                lastDi = DiPorts();
+                lastTick = Tick();
+                lastDi = DiPorts(lastTick);
                 poll.Enabled = value;
             }
         }
@@ -99,22 +101,29 @@ namespace StandIn
             return true;
         }
 
+        private long Tick() { return clock.ElapsedMilliseconds / TickMilliseconds; }
+
         /// <summary>The DI ports' values now: a deterministic function of the time since the board started.</summary>
-        private byte[] DiPorts()
+        private byte[] DiPorts() { return DiPorts(Tick()); }
+
+        private static byte[] DiPorts(long tick)
         {
-            long tick = clock.ElapsedMilliseconds / TickMilliseconds;
             return new[] { (byte)(tick % 256), (byte)(1 << (int)(tick / 4 % 8)) };
         }
 
+        /// <summary>Steps through every tick since the last poll, so no change of the DI lines goes unseen.</summary>
         private void Poll()
         {
-            byte[] di = DiPorts();
+            for (long now = Tick(); eventEnabled && lastTick < now; )
+            {
+                Step(DiPorts(++lastTick));
+            }
+        }
+
+        private void Step(byte[] di)
+        {
             byte[] before = lastDi;
             lastDi = di;
-            if (!eventEnabled)
-            {
-                return;
-            }
             for (int port = 0; port < PortCount; port++)
             {
                 PortEvent status = statusChange[port];
