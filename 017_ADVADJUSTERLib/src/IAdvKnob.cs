@@ -50,5 +50,10 @@ namespace ADVADJUSTERLib
         [DispId(-552)]
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         void AboutBox();
+        /// <summary>
+        /// The value of the knob's first pointer.
+        /// </summary>
+        [DispId(1)]
+        object Value { [DispId(1), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)] [return: MarshalAs(UnmanagedType.Struct)] get; [DispId(1), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)] [param: In, MarshalAs(UnmanagedType.Struct)] set; }
     }
 }

@@ -42,7 +42,7 @@ namespace ADVADJUSTERLib
     /// interfaces.
     /// </summary>
     [ComImport, ComSourceInterfaces("ADVADJUSTERLib._IAdvKnobEvents\0\0"), ClassInterface(ClassInterfaceType.None), Guid("B60329AF-8260-4180-862D-8DFFE254BC30"), TypeLibType((short) 2)]
-    public class AdvKnobClass : IAdvKnob, AdvKnob, _IAdvKnobEvents_Event
+    public partial class AdvKnobClass : IAdvKnob, AdvKnob, _IAdvKnobEvents_Event
     {
         // Methods
         [MethodImpl(MethodImplOptions.InternalCall), DispId(14)]
@@ -139,7 +139,7 @@ namespace ADVADJUSTERLib
     }
 
     [ComImport, Guid("576492FC-EB92-4311-A0B4-0A47317F642C"), ClassInterface(ClassInterfaceType.None), ComSourceInterfaces("ADVADJUSTERLib._IAdvSliderEvents\0\0"), TypeLibType((short) 2)]
-    public class AdvSliderClass : IAdvSlider, AdvSlider, _IAdvSliderEvents_Event
+    public partial class AdvSliderClass : IAdvSlider, AdvSlider, _IAdvSliderEvents_Event
     {
         // Methods
         [MethodImpl(MethodImplOptions.InternalCall), DispId(0x12)]

@@ -502,7 +502,7 @@ namespace ADVADJUSTERLib
 
 		public void Dispose()
 		{
-			Finalize();
+			Cleanup();
 			// This stops the runtime from finalizing the object later, after the explicit cleanup
 			// call above.
 			GC.SuppressFinalize(this);
@@ -992,7 +992,7 @@ namespace ADVADJUSTERLib
 
 		public void Dispose()
 		{
-			Finalize();
+			Cleanup();
 			GC.SuppressFinalize(this);
 		}
 
