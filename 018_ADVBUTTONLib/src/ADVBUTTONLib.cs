@@ -18,7 +18,7 @@ namespace ADVBUTTONLib
     [Guid("CDFD77E7-8A7C-4B3F-9572-FF48A12A53D6")]
     [ComSourceInterfaces("ADVBUTTONLib._IAdvButtonEvents\0\0")]
     [ComImport()]
-    public class AdvButtonClass : IAdvButton, AdvButton, _IAdvButtonEvents_Event
+    public partial class AdvButtonClass : IAdvButton, AdvButton, _IAdvButtonEvents_Event
     {
         /// <summary>
         /// Every extern member forwards to the COM object. Its DispId must equal the control's own
@@ -67,7 +67,7 @@ namespace ADVBUTTONLib
     [TypeLibType(((short)(4160)))]
     [Guid("91430C1A-8DCF-4CA2-B00E-55189453C31B")]
     [ComImport()]
-    public interface IAdvButton
+    public partial interface IAdvButton
     {
         [DispId(51)]
         [SpecialName]

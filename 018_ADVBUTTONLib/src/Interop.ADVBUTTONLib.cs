@@ -65,37 +65,26 @@ namespace ADVBUTTONLib
     /// are hidden from COM.
     /// </summary>
     [ComVisible(false)]
-    [TypeLibType(0x10)]
     public delegate void _IAdvButtonEvents_ValueChangedEventHandler(bool Value);
     [ComVisible(false)]
-    [TypeLibType(0x10)]
     public delegate void _IAdvButtonEvents_ObjectPositionChangeEventHandler([MarshalAs(UnmanagedType.BStr)] string bstrName, double fLeft, double fTop, double fRight, double fBottom);
     [ComVisible(false)]
-    [TypeLibType(0x10)]
     public delegate void _IAdvButtonEvents_ErrorEventHandler(short errorCode, [MarshalAs(UnmanagedType.BStr)] string errorMessage);
     [ComVisible(false)]
-    [TypeLibType(0x10)]
     public delegate void _IAdvButtonEvents_ClickEventHandler();
     [ComVisible(false)]
-    [TypeLibType(0x10)]
     public delegate void _IAdvButtonEvents_DblClickEventHandler();
     [ComVisible(false)]
-    [TypeLibType(0x10)]
     public delegate void _IAdvButtonEvents_KeyDownEventHandler(short KeyCode, short Shift);
-    [TypeLibType(0x10)]
     [ComVisible(false)]
     public delegate void _IAdvButtonEvents_KeyPressEventHandler(short KeyAscii);
-    [TypeLibType(0x10)]
     [ComVisible(false)]
     public delegate void _IAdvButtonEvents_KeyUpEventHandler(short KeyCode, short Shift);
     [ComVisible(false)]
-    [TypeLibType(0x10)]
     public delegate void _IAdvButtonEvents_MouseDownEventHandler(short Button, short Shift, [ComAliasName("stdole.OLE_XPOS_PIXELS")] int x, [ComAliasName("stdole.OLE_YPOS_PIXELS")] int y);
-    [TypeLibType(0x10)]
     [ComVisible(false)]
     public delegate void _IAdvButtonEvents_MouseMoveEventHandler(short Button, short Shift, [ComAliasName("stdole.OLE_XPOS_PIXELS")] int x, [ComAliasName("stdole.OLE_YPOS_PIXELS")] int y);
     [ComVisible(false)]
-    [TypeLibType(0x10)]
     public delegate void _IAdvButtonEvents_MouseUpEventHandler(short Button, short Shift, [ComAliasName("stdole.OLE_XPOS_PIXELS")] int x, [ComAliasName("stdole.OLE_YPOS_PIXELS")] int y);
     [Guid("fc0e37af-24a9-40d5-9a8c-368b4740dc99")]
     [TypeLibType(0x1040)]

@@ -742,7 +742,7 @@ namespace ADVBUTTONLib
 
         public void Dispose()
         {
-            Finalize();
+            Cleanup();
             // Keeps the garbage collector from running the finalizer again after the explicit call
             // above.
             System.GC.SuppressFinalize(this);
