@@ -9,7 +9,7 @@ namespace AxMitaVan
 	/// OnOnSecondHalfBulkDataTransferred, OnOnFirstHalfBulkDataTransferred, OnOnTerminate, OnOnUnderRun,
 	/// OnOnTimeOut).
 	/// </summary>
-	public class AxAdvAOEventMulticaster : MitaVan._IAdvAOEvents
+	public class AxAdvAOEventMulticaster : MitaVan._ISelnoviaAOEvents
 	{
 		/// <summary>
 		/// Every event is raised with this parent as the sender.

@@ -1,7 +1,7 @@
 namespace MitaVan {
     using System.Runtime.InteropServices;
 
-    internal sealed partial class _IAdvAOEvents_EventProvider : _IAdvAOEvents_Event, System.IDisposable {
+    internal sealed partial class _IAdvAOEvents_EventProvider : _ISelnoviaAOEvents_Event, System.IDisposable {
         
         /// <summary>
         /// Source of the connection point; set once by the constructor and only ever read by Init.
@@ -55,14 +55,14 @@ namespace MitaVan {
         /// All add and remove methods lock this instance, so sinks, cookies and the connection
         /// point change only one caller at a time.
         /// </summary>
-        public void add_OnDeviceRemoved(_IAdvAOEvents_OnDeviceRemovedEventHandler handler) {
+        public void add_OnDeviceRemoved(_ISelnoviaAOEvents_OnDeviceRemovedEventHandler handler) {
             lock(this) {
                 if ((m_ConnectionPoint == null)) {
                     this.Init();
                 }
                 // Each handler gets its own sink and its own Advise cookie, so adding the same
                 // handler twice creates two sinks.
-                _IAdvAOEvents_SinkHelper tmpSinkHelper = new _IAdvAOEvents_SinkHelper();
+                _ISelnoviaAOEvents_SinkHelper tmpSinkHelper = new _ISelnoviaAOEvents_SinkHelper();
                 int tmpCookie = 0;
                 // Advise runs before the cookie and delegate are stored. If it throws, nothing is
                 // added to the list.
@@ -77,13 +77,13 @@ namespace MitaVan {
         /// Precondition: at least one add must have run. Otherwise the sink list is null and
         /// reading Count throws.
         /// </summary>
-        public void remove_OnDeviceRemoved(_IAdvAOEvents_OnDeviceRemovedEventHandler handler) {
+        public void remove_OnDeviceRemoved(_ISelnoviaAOEvents_OnDeviceRemovedEventHandler handler) {
             lock(this) {
                 // The count is taken before any removal. It tells whether this sink was the last
                 // one left.
                 int tmpCount = m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < tmpCount); i = (i + 1)) {
-                    _IAdvAOEvents_SinkHelper tmpSinkHelper = ((_IAdvAOEvents_SinkHelper)(m_aEventSinkHelpers[i]));
+                    _ISelnoviaAOEvents_SinkHelper tmpSinkHelper = ((_ISelnoviaAOEvents_SinkHelper)(m_aEventSinkHelpers[i]));
                     // Only the first matching sink is removed, so one remove undoes one add. A
                     // null or unmatched handler removes nothing.
                     if (((tmpSinkHelper.m_OnDeviceRemovedDelegate != null) 
@@ -112,12 +112,12 @@ namespace MitaVan {
         /// <summary>
         /// Same pattern as add_OnDeviceRemoved; only the delegate field set on the sink differs.
         /// </summary>
-        public void add_OnSecondHalfBulkDataTransferred(_IAdvAOEvents_OnSecondHalfBulkDataTransferredEventHandler handler) {
+        public void add_OnSecondHalfBulkDataTransferred(_ISelnoviaAOEvents_OnSecondHalfBulkDataTransferredEventHandler handler) {
             lock(this) {
                 if ((m_ConnectionPoint == null)) {
                     this.Init();
                 }
-                _IAdvAOEvents_SinkHelper tmpSinkHelper = new _IAdvAOEvents_SinkHelper();
+                _ISelnoviaAOEvents_SinkHelper tmpSinkHelper = new _ISelnoviaAOEvents_SinkHelper();
                 int tmpCookie = 0;
                 m_ConnectionPoint.Advise(tmpSinkHelper, out tmpCookie);
                 tmpSinkHelper.m_dwCookie = tmpCookie;
@@ -130,11 +130,11 @@ namespace MitaVan {
         /// Same pattern and precondition as remove_OnDeviceRemoved, matching on the second-half
         /// delegate.
         /// </summary>
-        public void remove_OnSecondHalfBulkDataTransferred(_IAdvAOEvents_OnSecondHalfBulkDataTransferredEventHandler handler) {
+        public void remove_OnSecondHalfBulkDataTransferred(_ISelnoviaAOEvents_OnSecondHalfBulkDataTransferredEventHandler handler) {
             lock(this) {
                 int tmpCount = m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < tmpCount); i = (i + 1)) {
-                    _IAdvAOEvents_SinkHelper tmpSinkHelper = ((_IAdvAOEvents_SinkHelper)(m_aEventSinkHelpers[i]));
+                    _ISelnoviaAOEvents_SinkHelper tmpSinkHelper = ((_ISelnoviaAOEvents_SinkHelper)(m_aEventSinkHelpers[i]));
                     if (((tmpSinkHelper.m_OnSecondHalfBulkDataTransferredDelegate != null) 
                                 && tmpSinkHelper.m_OnSecondHalfBulkDataTransferredDelegate.Equals(handler))) {
                         m_aEventSinkHelpers.RemoveAt(i);
@@ -154,12 +154,12 @@ namespace MitaVan {
         /// <summary>
         /// Same pattern as add_OnDeviceRemoved, setting the first-half delegate.
         /// </summary>
-        public void add_OnFirstHalfBulkDataTransferred(_IAdvAOEvents_OnFirstHalfBulkDataTransferredEventHandler handler) {
+        public void add_OnFirstHalfBulkDataTransferred(_ISelnoviaAOEvents_OnFirstHalfBulkDataTransferredEventHandler handler) {
             lock(this) {
                 if ((m_ConnectionPoint == null)) {
                     this.Init();
                 }
-                _IAdvAOEvents_SinkHelper tmpSinkHelper = new _IAdvAOEvents_SinkHelper();
+                _ISelnoviaAOEvents_SinkHelper tmpSinkHelper = new _ISelnoviaAOEvents_SinkHelper();
                 int tmpCookie = 0;
                 m_ConnectionPoint.Advise(tmpSinkHelper, out tmpCookie);
                 tmpSinkHelper.m_dwCookie = tmpCookie;
@@ -172,11 +172,11 @@ namespace MitaVan {
         /// Same pattern and precondition as remove_OnDeviceRemoved, matching on the first-half
         /// delegate.
         /// </summary>
-        public void remove_OnFirstHalfBulkDataTransferred(_IAdvAOEvents_OnFirstHalfBulkDataTransferredEventHandler handler) {
+        public void remove_OnFirstHalfBulkDataTransferred(_ISelnoviaAOEvents_OnFirstHalfBulkDataTransferredEventHandler handler) {
             lock(this) {
                 int tmpCount = m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < tmpCount); i = (i + 1)) {
-                    _IAdvAOEvents_SinkHelper tmpSinkHelper = ((_IAdvAOEvents_SinkHelper)(m_aEventSinkHelpers[i]));
+                    _ISelnoviaAOEvents_SinkHelper tmpSinkHelper = ((_ISelnoviaAOEvents_SinkHelper)(m_aEventSinkHelpers[i]));
                     if (((tmpSinkHelper.m_OnFirstHalfBulkDataTransferredDelegate != null) 
                                 && tmpSinkHelper.m_OnFirstHalfBulkDataTransferredDelegate.Equals(handler))) {
                         m_aEventSinkHelpers.RemoveAt(i);
@@ -196,12 +196,12 @@ namespace MitaVan {
         /// <summary>
         /// Same pattern as add_OnDeviceRemoved, setting the terminate delegate.
         /// </summary>
-        public void add_OnTerminate(_IAdvAOEvents_OnTerminateEventHandler handler) {
+        public void add_OnTerminate(_ISelnoviaAOEvents_OnTerminateEventHandler handler) {
             lock(this) {
                 if ((m_ConnectionPoint == null)) {
                     this.Init();
                 }
-                _IAdvAOEvents_SinkHelper tmpSinkHelper = new _IAdvAOEvents_SinkHelper();
+                _ISelnoviaAOEvents_SinkHelper tmpSinkHelper = new _ISelnoviaAOEvents_SinkHelper();
                 int tmpCookie = 0;
                 m_ConnectionPoint.Advise(tmpSinkHelper, out tmpCookie);
                 tmpSinkHelper.m_dwCookie = tmpCookie;
@@ -214,11 +214,11 @@ namespace MitaVan {
         /// Same pattern and precondition as remove_OnDeviceRemoved, matching on the terminate
         /// delegate.
         /// </summary>
-        public void remove_OnTerminate(_IAdvAOEvents_OnTerminateEventHandler handler) {
+        public void remove_OnTerminate(_ISelnoviaAOEvents_OnTerminateEventHandler handler) {
             lock(this) {
                 int tmpCount = m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < tmpCount); i = (i + 1)) {
-                    _IAdvAOEvents_SinkHelper tmpSinkHelper = ((_IAdvAOEvents_SinkHelper)(m_aEventSinkHelpers[i]));
+                    _ISelnoviaAOEvents_SinkHelper tmpSinkHelper = ((_ISelnoviaAOEvents_SinkHelper)(m_aEventSinkHelpers[i]));
                     if (((tmpSinkHelper.m_OnTerminateDelegate != null) 
                                 && tmpSinkHelper.m_OnTerminateDelegate.Equals(handler))) {
                         m_aEventSinkHelpers.RemoveAt(i);
@@ -243,7 +243,7 @@ namespace MitaVan {
                 if ((m_ConnectionPoint == null)) {
                     this.Init();
                 }
-                _IAdvAOEvents_SinkHelper tmpSinkHelper = new _IAdvAOEvents_SinkHelper();
+                _ISelnoviaAOEvents_SinkHelper tmpSinkHelper = new _ISelnoviaAOEvents_SinkHelper();
                 int tmpCookie = 0;
                 m_ConnectionPoint.Advise(tmpSinkHelper, out tmpCookie);
                 tmpSinkHelper.m_dwCookie = tmpCookie;
@@ -260,7 +260,7 @@ namespace MitaVan {
             lock(this) {
                 int tmpCount = m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < tmpCount); i = (i + 1)) {
-                    _IAdvAOEvents_SinkHelper tmpSinkHelper = ((_IAdvAOEvents_SinkHelper)(m_aEventSinkHelpers[i]));
+                    _ISelnoviaAOEvents_SinkHelper tmpSinkHelper = ((_ISelnoviaAOEvents_SinkHelper)(m_aEventSinkHelpers[i]));
                     if (((tmpSinkHelper.m_OnUnderRunDelegate != null) 
                                 && tmpSinkHelper.m_OnUnderRunDelegate.Equals(handler))) {
                         m_aEventSinkHelpers.RemoveAt(i);
@@ -285,7 +285,7 @@ namespace MitaVan {
                 if ((m_ConnectionPoint == null)) {
                     this.Init();
                 }
-                _IAdvAOEvents_SinkHelper tmpSinkHelper = new _IAdvAOEvents_SinkHelper();
+                _ISelnoviaAOEvents_SinkHelper tmpSinkHelper = new _ISelnoviaAOEvents_SinkHelper();
                 int tmpCookie = 0;
                 m_ConnectionPoint.Advise(tmpSinkHelper, out tmpCookie);
                 tmpSinkHelper.m_dwCookie = tmpCookie;
@@ -302,7 +302,7 @@ namespace MitaVan {
             lock(this) {
                 int tmpCount = m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < tmpCount); i = (i + 1)) {
-                    _IAdvAOEvents_SinkHelper tmpSinkHelper = ((_IAdvAOEvents_SinkHelper)(m_aEventSinkHelpers[i]));
+                    _ISelnoviaAOEvents_SinkHelper tmpSinkHelper = ((_ISelnoviaAOEvents_SinkHelper)(m_aEventSinkHelpers[i]));
                     if (((tmpSinkHelper.m_OnTimeOutDelegate != null) 
                                 && tmpSinkHelper.m_OnTimeOutDelegate.Equals(handler))) {
                         m_aEventSinkHelpers.RemoveAt(i);

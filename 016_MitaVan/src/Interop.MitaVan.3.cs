@@ -5,17 +5,14 @@ namespace MitaVan
     using System;
 
     /// <summary>
-    /// Flag 16 is TypeLibTypeFlags.FHidden; ComVisible(false) keeps this delegate out of any
-    /// exported type library.
+    /// ComVisible(false) keeps this delegate out of any exported type library.
     /// </summary>
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((System.Int16)(16)))]
     [System.Runtime.InteropServices.ComVisibleAttribute(false)]
     public delegate void _IAdvAOEvents_OnTimeOutEventHandler();
 
     /// <summary>
     /// Takes no arguments, so handlers receive no details about the underrun.
     /// </summary>
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((System.Int16)(16)))]
     [System.Runtime.InteropServices.ComVisibleAttribute(false)]
     public delegate void _IAdvAOEvents_OnUnderRunEventHandler();
 }

@@ -39,12 +39,12 @@ namespace MitaVan
         /// <summary>
         ///The _ISelnoviaAOEvents_SinkHelper.m_OnTimeOutDelegate field.
         ///</summary>
-        public _ISelnoviaAOEvents_OnTimeOutEventHandler m_OnTimeOutDelegate;
+        public _IAdvAOEvents_OnTimeOutEventHandler m_OnTimeOutDelegate;
         
         /// <summary>
         ///The _ISelnoviaAOEvents_SinkHelper.m_OnUnderRunDelegate field.
         ///</summary>
-        public _ISelnoviaAOEvents_OnUnderRunEventHandler m_OnUnderRunDelegate;
+        public _IAdvAOEvents_OnUnderRunEventHandler m_OnUnderRunDelegate;
 
         /// <summary>
         /// Only code in this assembly can create the helper. Each instance forwards COM event calls
@@ -161,28 +161,24 @@ namespace MitaVan
     ///The _ISelnoviaAOEvents_OnDeviceRemovedEventHandler delegate.
     ///</summary>
     [ComVisible(false)]
-    [TypeLibType(((short)(16)))]
     public delegate void _ISelnoviaAOEvents_OnDeviceRemovedEventHandler(int deviceNumber);
     
     /// <summary>
     ///The _ISelnoviaAOEvents_OnFirstHalfBulkDataTransferredEventHandler delegate.
     ///</summary>
     [ComVisible(false)]
-    [TypeLibType(((short)(16)))]
     public delegate void _ISelnoviaAOEvents_OnFirstHalfBulkDataTransferredEventHandler([MarshalAs(UnmanagedType.Struct)] out object dataArray, ref int dataCount);
     
     /// <summary>
     ///The _ISelnoviaAOEvents_OnSecondHalfBulkDataTransferredEventHandler delegate.
     ///</summary>
     [ComVisible(false)]
-    [TypeLibType(((short)(16)))]
     public delegate void _ISelnoviaAOEvents_OnSecondHalfBulkDataTransferredEventHandler([MarshalAs(UnmanagedType.Struct)] out object dataArray, ref int dataCount);
     
     /// <summary>
     ///The _ISelnoviaAOEvents_OnTerminateEventHandler delegate.
     ///</summary>
     [ComVisible(false)]
-    [TypeLibType(((short)(16)))]
     public delegate void _ISelnoviaAOEvents_OnTerminateEventHandler();
     
     /// <summary>
@@ -245,6 +241,20 @@ namespace MitaVan
     [Guid("8DE4DEAD-30E3-4593-B44C-7B4F961A3749")]
     public interface ISelnoviaAO
     {
+        /// <summary>
+        /// The properties the programs use; the device's other properties are not declared.
+        /// </summary>
+        [DispId(1)] int DeviceNumber { get; }
+        [DispId(2)] string DeviceName { get; }
+        [DispId(4)] string LastErrorMessage { get; }
+        [DispId(5)] int ChannelMaxNumber { get; }
+        [DispId(6)] int ChannelNow { get; set; }
+        [DispId(7)] double DataAnalog { get; set; }
+        [DispId(8)] int DataDigital { get; set; }
+        [DispId(9)] int DataPhysics { get; set; }
+        [DispId(10)] int DataReferenceSource { get; set; }
+        [DispId(11)] int Resolution { get; }
+
         /// <summary>
         ///The ISelnoviaAO.SelectDevice method.
         ///</summary>
@@ -354,6 +364,29 @@ namespace MitaVan
     [Guid("C3991D96-7267-4FD1-8028-76D1DAFFE5B1")]
     public class SelnoviaAOClass : ISelnoviaAO, SelnoviaAO, _ISelnoviaAOEvents_Event
     {
+        [DispId(1)] public virtual extern int DeviceNumber { get; }
+        [DispId(2)] public virtual extern string DeviceName { get; }
+        [DispId(4)] public virtual extern string LastErrorMessage { get; }
+        [DispId(5)] public virtual extern int ChannelMaxNumber { get; }
+        [DispId(6)] public virtual extern int ChannelNow { get; set; }
+        [DispId(7)] public virtual extern double DataAnalog { get; set; }
+        [DispId(8)] public virtual extern int DataDigital { get; set; }
+        [DispId(9)] public virtual extern int DataPhysics { get; set; }
+        [DispId(10)] public virtual extern int DataReferenceSource { get; set; }
+        [DispId(11)] public virtual extern int Resolution { get; }
+        public virtual extern void add_OnDeviceRemoved(_ISelnoviaAOEvents_OnDeviceRemovedEventHandler handler);
+        public virtual extern void remove_OnDeviceRemoved(_ISelnoviaAOEvents_OnDeviceRemovedEventHandler handler);
+        public virtual extern void add_OnFirstHalfBulkDataTransferred(_ISelnoviaAOEvents_OnFirstHalfBulkDataTransferredEventHandler handler);
+        public virtual extern void remove_OnFirstHalfBulkDataTransferred(_ISelnoviaAOEvents_OnFirstHalfBulkDataTransferredEventHandler handler);
+        public virtual extern void add_OnSecondHalfBulkDataTransferred(_ISelnoviaAOEvents_OnSecondHalfBulkDataTransferredEventHandler handler);
+        public virtual extern void remove_OnSecondHalfBulkDataTransferred(_ISelnoviaAOEvents_OnSecondHalfBulkDataTransferredEventHandler handler);
+        public virtual extern void add_OnTerminate(_ISelnoviaAOEvents_OnTerminateEventHandler handler);
+        public virtual extern void remove_OnTerminate(_ISelnoviaAOEvents_OnTerminateEventHandler handler);
+        public virtual extern void add_OnUnderRun(_IAdvAOEvents_OnUnderRunEventHandler handler);
+        public virtual extern void remove_OnUnderRun(_IAdvAOEvents_OnUnderRunEventHandler handler);
+        public virtual extern void add_OnTimeOut(_IAdvAOEvents_OnTimeOutEventHandler handler);
+        public virtual extern void remove_OnTimeOut(_IAdvAOEvents_OnTimeOutEventHandler handler);
+
         /// <summary>
         ///The SelnoviaAOClass.SelectDevice method.
         ///</summary>
