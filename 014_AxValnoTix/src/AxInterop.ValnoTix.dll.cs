@@ -7,14 +7,14 @@ namespace AxValnoTix
 
     /// <summary>
     /// This is a Windows Forms host for the thermometer ActiveX control. Each member forwards to
-    /// the control's IAdvThermo interface and throws InvalidActiveXStateException while the control
+    /// the control's ISelnoviaThermo interface and throws InvalidActiveXStateException while the control
     /// is not yet attached.
     /// </summary>
     [DesignTimeVisible(true)]
     [AxHost.ClsidAttribute("{400ca68b-f90b-4c56-8939-b9b8afc1a370}")]
-    public class AxAdvThermo : System.Windows.Forms.AxHost
+    public class AxAdvThermo : AxHost
     {
-        private ValnoTix.IAdvThermo ocx;
+        private ValnoTix.ISelnoviaThermo ocx;
         private AxAdvThermoEventMulticaster eventMulticaster;
         private System.Windows.Forms.AxHost.ConnectionPointCookie cookie;
 
@@ -304,7 +304,7 @@ namespace AxValnoTix
             // interface gains another overload named GetValueRange, GetMethod throws
             // AmbiguousMatchException.
             object[] parameters = new object[] { channel, System.Reflection.Missing.Value, System.Reflection.Missing.Value, System.Reflection.Missing.Value };
-            Type type = typeof(ValnoTix.IAdvThermo);
+            Type type = typeof(ValnoTix.ISelnoviaThermo);
             System.Reflection.MethodInfo method = type.GetMethod("GetValueRange");
             // MethodInfo.Invoke wraps any exception from the control in TargetInvocationException.
             // Callers see that wrapper here, but the raw exception from the overload with out
@@ -344,7 +344,7 @@ namespace AxValnoTix
             // are passed as Missing.Value and whatever the control writes back is discarded. Only
             // the success flag reaches the caller.
             object[] parameters = new object[] { System.Reflection.Missing.Value, System.Reflection.Missing.Value, System.Reflection.Missing.Value };
-            Type type = typeof(ValnoTix.IAdvThermo);
+            Type type = typeof(ValnoTix.ISelnoviaThermo);
             System.Reflection.MethodInfo method = type.GetMethod("GetValueRangeListNext");
             return (bool) method.Invoke(this.ocx, parameters);
         }
@@ -372,7 +372,7 @@ namespace AxValnoTix
             // to reset or check the range enumeration when the boundary values themselves are not
             // needed.
             object[] parameters = new object[] { System.Reflection.Missing.Value, System.Reflection.Missing.Value, System.Reflection.Missing.Value };
-            Type type = typeof(ValnoTix.IAdvThermo);
+            Type type = typeof(ValnoTix.ISelnoviaThermo);
             System.Reflection.MethodInfo method = type.GetMethod("GetValueRangeListFirst");
             return (bool) method.Invoke(this.ocx, parameters);
         }
@@ -435,7 +435,7 @@ namespace AxValnoTix
             try
             {
                 this.eventMulticaster = new AxAdvThermoEventMulticaster(this);
-                this.cookie = new System.Windows.Forms.AxHost.ConnectionPointCookie(this.ocx, this.eventMulticaster, typeof(ValnoTix._IAdvThermoEvents));
+                this.cookie = new System.Windows.Forms.AxHost.ConnectionPointCookie(this.ocx, this.eventMulticaster, typeof(ValnoTix._ISelnoviaThermoEvents));
             }
             catch (Exception)
             {
@@ -467,7 +467,7 @@ namespace AxValnoTix
             {
                 // GetOcx returns the underlying COM object only after the control has been
                 // created. Until then every wrapper member sees a null ocx.
-                this.ocx = (ValnoTix.IAdvThermo) this.GetOcx();
+                this.ocx = (ValnoTix.ISelnoviaThermo) this.GetOcx();
             }
             catch (Exception)
             {

@@ -48,6 +48,20 @@ namespace ValnoTix
     [System.Runtime.InteropServices.Guid("400CA68B-F90B-4C56-8939-B9B8AFC1A370")]
     public class SelnoviaThermoClass : ValnoTix.ISelnoviaThermo, ValnoTix.SelnoviaThermo, ValnoTix._ISelnoviaThermoEvents_Event
     {
+        [System.Runtime.InteropServices.DispId(1)] public virtual extern int DeviceNumber { get; set; }
+        [System.Runtime.InteropServices.DispId(2)] public virtual extern string DeviceName { get; }
+        [System.Runtime.InteropServices.DispId(5)] public virtual extern int ChannelMaxNumber { get; }
+        [System.Runtime.InteropServices.DispId(6)] public virtual extern string DataValueRange { get; set; }
+        [System.Runtime.InteropServices.DispId(7)] public virtual extern int ChannelNow { get; set; }
+        [System.Runtime.InteropServices.DispId(9)] public virtual extern int LastErrorCode { get; set; }
+        [System.Runtime.InteropServices.DispId(10)] public virtual extern string LastErrorMessage { get; set; }
+        [System.Runtime.InteropServices.DispId(11)] public virtual extern int ChannelSignalConnection { get; set; }
+        [System.Runtime.InteropServices.DispId(12)] public virtual extern ValnoTix.ThermocoupleType ThermocoupleType { get; set; }
+        [System.Runtime.InteropServices.DispId(13)] public virtual extern ValnoTix.TemperatureScale TemperatureScale { get; set; }
+        [System.Runtime.InteropServices.DispId(14)] public virtual extern double Temperature { get; }
+        [System.Runtime.InteropServices.DispId(22)] public virtual extern int ChannelOfExpansionBoard { get; set; }
+        public virtual extern void add_OnDeviceRemoved(ValnoTix._ISelnoviaThermoEvents_OnDeviceRemovedEventHandler handler);
+        public virtual extern void remove_OnDeviceRemoved(ValnoTix._ISelnoviaThermoEvents_OnDeviceRemovedEventHandler handler);
 
         /// <summary>
         /// Each DispId must match the ISelnoviaThermo member with the same name; a mismatch sends
@@ -186,6 +200,22 @@ namespace ValnoTix
     [System.Runtime.InteropServices.TypeLibType((System.Int16)(4160))]
     public interface ISelnoviaThermo
     {
+        /// <summary>
+        /// The properties AxAdvThermo forwards; their DispIds are the wrapper's.
+        /// </summary>
+        [System.Runtime.InteropServices.DispId(1)] int DeviceNumber { get; set; }
+        [System.Runtime.InteropServices.DispId(2)] string DeviceName { get; }
+        [System.Runtime.InteropServices.DispId(5)] int ChannelMaxNumber { get; }
+        [System.Runtime.InteropServices.DispId(6)] string DataValueRange { get; set; }
+        [System.Runtime.InteropServices.DispId(7)] int ChannelNow { get; set; }
+        [System.Runtime.InteropServices.DispId(9)] int LastErrorCode { get; set; }
+        [System.Runtime.InteropServices.DispId(10)] string LastErrorMessage { get; set; }
+        [System.Runtime.InteropServices.DispId(11)] int ChannelSignalConnection { get; set; }
+        [System.Runtime.InteropServices.DispId(12)] ValnoTix.ThermocoupleType ThermocoupleType { get; set; }
+        [System.Runtime.InteropServices.DispId(13)] ValnoTix.TemperatureScale TemperatureScale { get; set; }
+        [System.Runtime.InteropServices.DispId(14)] double Temperature { get; }
+        [System.Runtime.InteropServices.DispId(22)] int ChannelOfExpansionBoard { get; set; }
+        
         
         [System.Runtime.InteropServices.DispId(15)]
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
@@ -240,6 +270,5 @@ namespace ValnoTix
     /// Hidden from COM; it exists only for managed subscribers to the removal event.
     /// </summary>
     [System.Runtime.InteropServices.ComVisible(false)]
-    [System.Runtime.InteropServices.TypeLibType((System.Int16)(16))]
     public delegate void _ISelnoviaThermoEvents_OnDeviceRemovedEventHandler(int DeviceNumber);
 }

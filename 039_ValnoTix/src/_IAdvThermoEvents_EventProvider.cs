@@ -6,7 +6,7 @@ namespace ValnoTix
     using System.Collections;
     
     // Event source helper class
-    internal sealed partial class _IAdvThermoEvents_EventProvider: _IAdvThermoEvents_Event, IDisposable
+    internal sealed partial class _IAdvThermoEvents_EventProvider: _ISelnoviaThermoEvents_Event, IDisposable
     {
         private UCOMIConnectionPointContainer m_ConnectionPointContainer;
         private ArrayList m_aEventSinkHelpers;
@@ -22,7 +22,7 @@ namespace ValnoTix
             m_ConnectionPoint = tmp;
             m_aEventSinkHelpers = new ArrayList();
         }
-        public void add_OnDeviceRemoved(_IAdvThermoEvents_OnDeviceRemovedEventHandler handler)
+        public void add_OnDeviceRemoved(_ISelnoviaThermoEvents_OnDeviceRemovedEventHandler handler)
         {
             // Add and remove share the list and connection point, so both lock the same object.
             lock(this)
@@ -31,7 +31,7 @@ namespace ValnoTix
                 // last one is removed.
                 if (m_ConnectionPoint == null) 
                     Init();
-                _IAdvThermoEvents_SinkHelper aSinkHelper = new _IAdvThermoEvents_SinkHelper();
+                _ISelnoviaThermoEvents_SinkHelper aSinkHelper = new _ISelnoviaThermoEvents_SinkHelper();
                 int cookie = 0;
                 // Each handler gets its own sink and cookie, which Unadvise needs later.
                 m_ConnectionPoint.Advise(aSinkHelper, out cookie);
@@ -41,7 +41,7 @@ namespace ValnoTix
             }
         }
 
-        public void remove_OnDeviceRemoved(_IAdvThermoEvents_OnDeviceRemovedEventHandler handler)
+        public void remove_OnDeviceRemoved(_ISelnoviaThermoEvents_OnDeviceRemovedEventHandler handler)
         {	
             lock(this)
             {
@@ -49,7 +49,7 @@ namespace ValnoTix
                 int i;
                 for(i=0; i<count; i++)
                 {
-                    _IAdvThermoEvents_SinkHelper aSink = (_IAdvThermoEvents_SinkHelper)m_aEventSinkHelpers[i];
+                    _ISelnoviaThermoEvents_SinkHelper aSink = (_ISelnoviaThermoEvents_SinkHelper)m_aEventSinkHelpers[i];
                     // Only the first matching sink is removed, so a handler added twice needs two
                     // removals.
                     if (aSink.m_OnDeviceRemovedDelegate != null && aSink.m_OnDeviceRemovedDelegate.Equals(handler))
@@ -78,7 +78,7 @@ namespace ValnoTix
 
         public void Dispose()
         {
-            this.Finalize();
+            this.Cleanup();
             GC.SuppressFinalize(this);
         }
     }
