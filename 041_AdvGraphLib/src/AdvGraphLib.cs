@@ -100,6 +100,25 @@ namespace AdvGraphLib
         [DispId(42)]
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         void ChartFileStop();
+
+        /// <summary>
+        /// The graph's collections and track mode, declared after every method above so that no
+        /// earlier slot moves.
+        /// </summary>
+        [DispId(43)]
+        IAdvPlots Plots { [DispId(43)] [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)] [return: MarshalAs(UnmanagedType.Interface)] get; }
+
+        [DispId(44)]
+        IAdvAxes Axes { [DispId(44)] [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)] [return: MarshalAs(UnmanagedType.Interface)] get; }
+
+        [DispId(45)]
+        IAdvAnnotations Annotations { [DispId(45)] [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)] [return: MarshalAs(UnmanagedType.Interface)] get; }
+
+        [DispId(46)]
+        IAdvCursors Cursors { [DispId(46)] [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)] [return: MarshalAs(UnmanagedType.Interface)] get; }
+
+        [DispId(47)]
+        AdvGraphTrackMode TrackMode { [DispId(47)] [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)] get; [DispId(47)] [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)] [param: In] set; }
     }
 
     /// <summary>
@@ -142,6 +161,16 @@ namespace AdvGraphLib
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         [DispId(21)]
         void ImportStyle([MarshalAs(UnmanagedType.BStr)] string szFilePath);
+
+        /// <summary>
+        /// The colour map and the axes, declared after every method above so that no earlier slot
+        /// moves.
+        /// </summary>
+        [DispId(22)]
+        IAdvGradientMap Map { [DispId(22)] [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)] [return: MarshalAs(UnmanagedType.Interface)] get; }
+
+        [DispId(23)]
+        IAdvAxes Axes { [DispId(23)] [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)] [return: MarshalAs(UnmanagedType.Interface)] get; }
     }
 
     [ComImport]

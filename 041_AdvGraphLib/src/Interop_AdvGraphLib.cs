@@ -182,6 +182,20 @@ namespace AdvGraphLib
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispIdAttribute(42)]
         public virtual extern void ChartFileStop();
+
+        /// <summary>
+        /// The collections and track mode of IAdvGraph, reached through the native object like
+        /// every member above.
+        /// </summary>
+        public virtual extern IAdvPlots Plots { [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] get; }
+
+        public virtual extern IAdvAxes Axes { [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] get; }
+
+        public virtual extern IAdvAnnotations Annotations { [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] get; }
+
+        public virtual extern IAdvCursors Cursors { [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] get; }
+
+        public virtual extern AdvGraphTrackMode TrackMode { [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] get; [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] set; }
     }
 
     [System.Runtime.InteropServices.GuidAttribute("C01CDB52-5C42-4B2F-8E49-4486414499F1")]

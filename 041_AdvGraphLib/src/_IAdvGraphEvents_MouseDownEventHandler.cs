@@ -6,6 +6,6 @@ namespace AdvGraphLib
     /// Raised by the chart control. The x and y values are pixel positions on the control, not data
     /// values.
     /// </summary>
-    [ComVisible(false), TypeLibType((short) 0x10)]
+    [ComVisible(false)]
     public delegate void _IAdvGraphEvents_MouseDownEventHandler(short button, short shift, [ComAliasName("stdole.OLE_XPOS_PIXELS")] int x, [ComAliasName("stdole.OLE_YPOS_PIXELS")] int y);
 }

@@ -6,6 +6,6 @@ namespace AdvGraphLib
     /// Same VARIANT coordinates as plot-area mouse-down. Cast them only after checking their
     /// run-time type.
     /// </summary>
-    [TypeLibType((short) 0x10), ComVisible(false)]
+    [ComVisible(false)]
     public delegate void _IAdvGraphEvents_PlotAreaMouseMoveEventHandler(short button, short shift, [MarshalAs(UnmanagedType.Struct)] ref object xPos, [MarshalAs(UnmanagedType.Struct)] ref object yPos);
 }

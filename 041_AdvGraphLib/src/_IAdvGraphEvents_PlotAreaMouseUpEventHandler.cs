@@ -5,6 +5,6 @@ namespace AdvGraphLib
     /// <summary>
     /// Plot-area release. The coordinates are VARIANT-marshalled refs, as for mouse-down.
     /// </summary>
-    [TypeLibType((short) 0x10), ComVisible(false)]
+    [ComVisible(false)]
     public delegate void _IAdvGraphEvents_PlotAreaMouseUpEventHandler(short button, short shift, [MarshalAs(UnmanagedType.Struct)] ref object xPos, [MarshalAs(UnmanagedType.Struct)] ref object yPos);
 }

@@ -5,6 +5,6 @@ namespace AdvGraphLib
     /// <summary>
     /// No arguments, so the click position is not reported. Use the mouse events when it is needed.
     /// </summary>
-    [TypeLibType((short) 0x10), ComVisible(false)]
+    [ComVisible(false)]
     public delegate void _IAdvIntensityGraphEvents_ClickEventHandler();
 }

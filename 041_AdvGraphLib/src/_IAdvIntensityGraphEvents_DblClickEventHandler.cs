@@ -5,6 +5,6 @@ namespace AdvGraphLib
     /// <summary>
     /// Carries no arguments, like Click.
     /// </summary>
-    [ComVisible(false), TypeLibType((short) 0x10)]
+    [ComVisible(false)]
     public delegate void _IAdvIntensityGraphEvents_DblClickEventHandler();
 }

@@ -6,6 +6,6 @@ namespace AdvGraphLib
     /// errorMessage is marshalled as a BSTR. The delegate must keep this to match the COM
     /// signature.
     /// </summary>
-    [TypeLibType((short) 0x10), ComVisible(false)]
+    [ComVisible(false)]
     public delegate void _IAdvIntensityGraphEvents_ErrorEventHandler(short errorCode, [MarshalAs(UnmanagedType.BStr)] string errorMessage);
 }

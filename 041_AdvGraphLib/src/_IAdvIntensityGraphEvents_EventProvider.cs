@@ -804,7 +804,7 @@ namespace AdvGraphLib
 
         public void Dispose()
         {
-            Finalize();
+            Cleanup();
             // Cleanup has already run in the call above, so the garbage collector is told not to
             // run the finalizer again for this object.
             GC.SuppressFinalize(this);

@@ -5,6 +5,6 @@ namespace AdvGraphLib
     /// <summary>
     /// keyCode with a shift-state mask, matching KeyDown on the event interface.
     /// </summary>
-    [ComVisible(false), TypeLibType((short) 0x10)]
+    [ComVisible(false)]
     public delegate void _IAdvIntensityGraphEvents_KeyDownEventHandler(short keyCode, short shift);
 }

@@ -5,6 +5,6 @@ namespace AdvGraphLib
     /// <summary>
     /// Single 16-bit character code for the key pressed.
     /// </summary>
-    [TypeLibType((short) 0x10), ComVisible(false)]
+    [ComVisible(false)]
     public delegate void _IAdvIntensityGraphEvents_KeyPressEventHandler(short keyAscii);
 }

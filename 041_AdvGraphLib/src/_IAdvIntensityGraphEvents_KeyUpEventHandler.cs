@@ -5,6 +5,6 @@ namespace AdvGraphLib
     /// <summary>
     /// Same arguments as KeyDown, sent when the key is released.
     /// </summary>
-    [ComVisible(false), TypeLibType((short) 0x10)]
+    [ComVisible(false)]
     public delegate void _IAdvIntensityGraphEvents_KeyUpEventHandler(short keyCode, short shift);
 }

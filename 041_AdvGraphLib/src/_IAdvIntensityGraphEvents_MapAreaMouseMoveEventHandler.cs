@@ -5,6 +5,6 @@ namespace AdvGraphLib
     /// <summary>
     /// Map-area move. It has the same VARIANT x and y as map-area press.
     /// </summary>
-    [TypeLibType((short) 0x10), ComVisible(false)]
+    [ComVisible(false)]
     public delegate void _IAdvIntensityGraphEvents_MapAreaMouseMoveEventHandler(short button, short shift, [MarshalAs(UnmanagedType.Struct)] ref object xPos, [MarshalAs(UnmanagedType.Struct)] ref object yPos);
 }

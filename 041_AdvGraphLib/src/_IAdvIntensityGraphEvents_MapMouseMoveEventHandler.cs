@@ -5,6 +5,6 @@ namespace AdvGraphLib
     /// <summary>
     /// Map move. It has the same three VARIANT arguments as map press.
     /// </summary>
-    [ComVisible(false), TypeLibType((short) 0x10)]
+    [ComVisible(false)]
     public delegate void _IAdvIntensityGraphEvents_MapMouseMoveEventHandler(short button, short shift, [MarshalAs(UnmanagedType.Struct)] ref object xPos, [MarshalAs(UnmanagedType.Struct)] ref object yPos, [MarshalAs(UnmanagedType.Struct)] ref object zPos);
 }

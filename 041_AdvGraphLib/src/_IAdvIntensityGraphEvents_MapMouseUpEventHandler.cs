@@ -5,6 +5,6 @@ namespace AdvGraphLib
     /// <summary>
     /// Map release. It mirrors map press and must match it in signature.
     /// </summary>
-    [ComVisible(false), TypeLibType((short) 0x10)]
+    [ComVisible(false)]
     public delegate void _IAdvIntensityGraphEvents_MapMouseUpEventHandler(short button, short shift, [MarshalAs(UnmanagedType.Struct)] ref object xPos, [MarshalAs(UnmanagedType.Struct)] ref object yPos, [MarshalAs(UnmanagedType.Struct)] ref object zPos);
 }

@@ -5,6 +5,6 @@ namespace AdvGraphLib
     /// <summary>
     /// Stock mouse-move. x and y are pixel positions, not map coordinates.
     /// </summary>
-    [TypeLibType((short) 0x10), ComVisible(false)]
+    [ComVisible(false)]
     public delegate void _IAdvIntensityGraphEvents_MouseMoveEventHandler(short button, short shift, [ComAliasName("stdole.OLE_XPOS_PIXELS")] int x, [ComAliasName("stdole.OLE_YPOS_PIXELS")] int y);
 }
