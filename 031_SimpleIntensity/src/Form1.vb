@@ -81,7 +81,7 @@ Partial Public Class Form1
         ' Range 0 to 2 must match the three labels and the cases in PointerValueChanged.
         AxAdvSlider1.Axis.Maximum = 2
         AxAdvSlider1.Axis.Minimum = 0
-        AxAdvSlider1.Axis.Ticks.DivisionType = ADVADJUSTERLib.AdvDivisionType.Discrete
+        AxAdvSlider1.Axis.Ticks.DivisionType = ADVADJUSTERLib.AdvDivisionType.advNumeric
         AxAdvSlider1.Axis.Ticks.Major = 2
         AxAdvSlider1.Axis.Ticks.Minor = 0
 	End Sub

@@ -1,9 +1,9 @@
 // STAND-IN for the intensity graph's colour map and colour table, parts of a native control that
 // cannot be had here. The map holds (x, y, z) points; with Interpolation on it gives the z of any
 // place between them: a thin-plate spline through the points (Spline) or their inverse-distance
-// weighted mean (InverseDistance). The colour table turns a z, as a share of the
-// map's z range, into a colour from the entries it loaded from a .clr file: one entry a line,
-// "share red green blue" (share 0 to 1, colours 0 to 255), blended between entries.
+// weighted mean (InverseDistance). The colour table turns a z, as a share of the map's z range,
+// into a colour from the entries it loaded from a .clr file: one entry a line, "share red green
+// blue" (share 0 to 1, colours 0 to 255; lines starting with # are notes), blended between entries.
 namespace StandIn
 {
     using System;
@@ -19,8 +19,8 @@ namespace StandIn
         private readonly IGraphOwner owner;
         private List<KeyValuePair<double, Color>> entries = new List<KeyValuePair<double, Color>>
         {
-            new KeyValuePair<double, Color>(0, Color.Black),
-            new KeyValuePair<double, Color>(1, Color.White),
+            new KeyValuePair<double, Color>(0, Color.Blue),
+            new KeyValuePair<double, Color>(1, Color.Red),
         };
 
         internal ColorTable(IGraphOwner owner)
@@ -28,24 +28,23 @@ namespace StandIn
             this.owner = owner;
         }
 
-        /// <summary>Reads the entries of a .clr file; a Windows path (backslashes) is taken as it is meant.</summary>
+        /// <summary>Reads the entries of a .clr file.</summary>
         public void LoadFromFile(string filePath, int reserved)
         {
-            string path = Path.DirectorySeparatorChar == '\\' ? filePath : filePath.Replace('\\', Path.DirectorySeparatorChar);
             var read = new List<KeyValuePair<double, Color>>();
-            foreach (string line in File.ReadAllLines(path).Select(l => l.Trim()).Where(l => l.Length > 0 && !l.StartsWith("#")))
+            foreach (string line in File.ReadAllLines(filePath).Select(l => l.Trim()).Where(l => l.Length > 0 && !l.StartsWith("#")))
             {
                 double[] f = line.Split(new[] { ' ', '\t', ',' }, StringSplitOptions.RemoveEmptyEntries)
                     .Select(s => double.Parse(s, CultureInfo.InvariantCulture)).ToArray();
                 if (f.Length != 4)
                 {
-                    throw new FormatException(path + ": \"" + line + "\" is not \"share red green blue\".");
+                    throw new FormatException(filePath + ": \"" + line + "\" is not \"share red green blue\".");
                 }
                 read.Add(new KeyValuePair<double, Color>(f[0], Color.FromArgb((int)f[1], (int)f[2], (int)f[3])));
             }
             if (read.Count == 0)
             {
-                throw new FormatException(path + " holds no colour.");
+                throw new FormatException(filePath + " holds no colour.");
             }
             entries = read.OrderBy(e => e.Key).ToList();
             owner.Changed();
