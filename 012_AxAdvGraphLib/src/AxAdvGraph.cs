@@ -385,6 +385,10 @@ namespace AxAdvGraphLib
         }
     }
 
+    /// <summary>
+    /// The arguments of the graph's events, one class an event. Fields passed by reference to the
+    /// multicaster are read back after the handlers run, so a handler may change them.
+    /// </summary>
     public class _IAdvGraphEvents_MouseUpEvent
     {
         public short button;
@@ -733,6 +737,9 @@ namespace AxAdvGraphLib
         }
     }
 
+    /// <summary>
+    /// The handlers of the wrapper's events: the wrapper as sender and the event's arguments.
+    /// </summary>
     public delegate void _IAdvGraphEvents_MouseUpEventHandler(object sender, _IAdvGraphEvents_MouseUpEvent e);
 
     public delegate void _IAdvGraphEvents_MouseMoveEventHandler(object sender, _IAdvGraphEvents_MouseMoveEvent e);

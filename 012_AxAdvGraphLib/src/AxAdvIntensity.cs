@@ -284,6 +284,10 @@ namespace AxAdvGraphLib
         }
     }
 
+    /// <summary>
+    /// The arguments of the intensity graph's events, one class an event. Fields passed by reference to the
+    /// multicaster are read back after the handlers run, so a handler may change them.
+    /// </summary>
     public class _IAdvIntensityGraphEvents_MouseUpEvent
     {
         public short button;
@@ -480,6 +484,9 @@ namespace AxAdvGraphLib
         }
     }
 
+    /// <summary>
+    /// The handlers of the wrapper's events: the wrapper as sender and the event's arguments.
+    /// </summary>
     public delegate void _IAdvIntensityGraphEvents_MouseUpEventHandler(object sender, _IAdvIntensityGraphEvents_MouseUpEvent e);
 
     public delegate void _IAdvIntensityGraphEvents_MouseMoveEventHandler(object sender, _IAdvIntensityGraphEvents_MouseMoveEvent e);

@@ -276,19 +276,18 @@ namespace StandIn
     public class GraphPlots : GraphCollection<GraphPlot>, IAdvPlots
     {
         private readonly AdvGraph graph;
-        private int made;
 
         internal GraphPlots(AdvGraph graph)
         {
             this.graph = graph;
-            Items.Add(new GraphPlot(graph, made++));
+            Items.Add(new GraphPlot(graph, 0));
         }
 
         IAdvPlot IAdvPlots.Item(object index) => Item(index);
 
         public IAdvPlot Add()
         {
-            var plot = new GraphPlot(graph, made++);
+            var plot = new GraphPlot(graph, Items.Count);
             Items.Add(plot);
             graph.Changed();
             return plot;
