@@ -5,7 +5,7 @@ set -uo pipefail
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
 
-dotnet build Examples.sln -nologo -v:q || { echo "0 passed, 1 failed (the build failed)"; exit 1; }
+dotnet build Examples.sln -nologo -v:q -clp:ErrorsOnly || { echo "0 passed, 1 failed (the build failed)"; exit 1; }
 
 packages="${NUGET_PACKAGES:-$HOME/.nuget/packages}"
 runner="$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
