@@ -9,7 +9,7 @@ namespace ADVEDITLib
     [System.Runtime.InteropServices.ComImport]
     [System.Runtime.InteropServices.GuidAttribute("2405D897-69A7-4D0E-91FF-A7931EEDC3B7")]
     [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FDual | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
-    public interface IAdvLED
+    public partial interface IAdvLED
     {
 
         /// <summary>

@@ -864,12 +864,12 @@ namespace ADVEDITLib
         }
 
         /// <summary>
-        /// Calls Finalize directly, then suppresses finalization so the runtime does not queue this
+        /// Calls Cleanup directly, then suppresses finalization so the runtime does not queue this
         /// object for it afterwards.
         /// </summary>
         public void Dispose()
         {
-            Finalize();
+            Cleanup();
             GC.SuppressFinalize(this);
         }
     }

@@ -112,6 +112,12 @@ namespace StandIn
 
         protected void SetAboutBoxDelegate(AboutBoxDelegate d) { aboutBoxDelegate = d; }
 
+        /// <summary>Virtual as in AxHost, so a wrapper can pass Enabled on to its control.</summary>
+        public new virtual bool Enabled { get { return base.Enabled; } set { base.Enabled = value; } }
+
+        /// <summary>True once the control is created, so its properties can be read.</summary>
+        protected bool PropsValid() { return ocx != null; }
+
         public object GetOcx() { return ocx; }
 
         protected virtual void AttachInterfaces() { }
