@@ -26,4 +26,16 @@ Public Module UserInput
         Drag(control, x, y, x, y)
     End Sub
 
+    ''' <summary>Clicks a button control as the user does, on the control it hosts.</summary>
+    Public Sub Press(button As AxADVBUTTONLib.AxAdvButton)
+        DirectCast(button.GetOcx(), IButtonControl).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Types a number into a numeric edit, on the text box it hosts.</summary>
+    Public Sub TypeInto(edit As AxADVEDITLib.AxAdvNumEdit, text As String)
+        Shown(edit).Text = text
+        Application.DoEvents()
+    End Sub
+
 End Module
