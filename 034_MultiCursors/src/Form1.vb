@@ -18,8 +18,8 @@ Partial Public Class Form1
 
     Private Sub AdvBtnCtrl1_ValueChanged(ByVal eventSender As System.Object, ByVal eventArgs As AxADVBUTTONLib._IAdvButtonEvents_ValueChangedEvent) Handles AdvBtnCtrl1.ValueChanged
         If eventArgs.value = True Then
-            cursor1.SnapMode = AdvGraphLib.AdvCursorSnapMode.SnapModeFloating
-            cursor2.SnapMode = AdvGraphLib.AdvCursorSnapMode.SnapModeFloating
+            cursor1.SnapMode = AdvGraphLib.AdvCursorSnapMode.advSnapFloating
+            cursor2.SnapMode = AdvGraphLib.AdvCursorSnapMode.advSnapFloating
 
             ' Readings are refreshed after the mode change.
             AdvLED1.Value = cursor1.XPosition
@@ -30,8 +30,8 @@ Partial Public Class Form1
             AdvLED5.Value = cursor1.XPosition - cursor2.XPosition
             AdvLED6.Value = cursor1.YPosition - cursor2.YPosition
         Else
-            cursor1.SnapMode = AdvGraphLib.AdvCursorSnapMode.SnapModeLocked
-            cursor2.SnapMode = AdvGraphLib.AdvCursorSnapMode.SnapModeLocked
+            cursor1.SnapMode = AdvGraphLib.AdvCursorSnapMode.advSnapPointsOnPlot
+            cursor2.SnapMode = AdvGraphLib.AdvCursorSnapMode.advSnapPointsOnPlot
 
             AdvLED1.Value = cursor1.XPosition
             AdvLED2.Value = cursor1.YPosition
