@@ -77,16 +77,16 @@ Friend Class Form1
 	
     Private Sub Form1_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 
-        AdvGraph1.TrackMode = AdvGraphLib.AdvGraphTrackMode.AdgTrackOnDataPoints 'Set track mode to data points
+        AdvGraph1.TrackMode = AdvGraphLib.AdvGraphTrackMode.advTrackModeAllEvents 'Set track mode to data points
         AnnotationMin = AdvGraph1.Annotations.Add 'Add a new annotation and set the defaults
         AnnotationMin.Plot = AdvGraph1.Plots.Item(0)
-        AnnotationMin.SnapMode = AdvGraphLib.AdvCursorSnapMode.AdgCursorSnapToPoint
+        AnnotationMin.SnapMode = AdvGraphLib.AdvCursorSnapMode.advSnapAnchoredToPoint
         AnnotationMin.Caption = "Minimum" 'Set caption
         AnnotationMin.Visible = False 'Hide the annotation
 
         AnnotationMax = AdvGraph1.Annotations.Add
         AnnotationMax.Plot = AdvGraph1.Plots.Item(0)
-        AnnotationMax.SnapMode = AdvGraphLib.AdvCursorSnapMode.AdgCursorSnapToPoint
+        AnnotationMax.SnapMode = AdvGraphLib.AdvCursorSnapMode.advSnapAnchoredToPoint
         AnnotationMax.Caption = "Maximum" 'Set caption
         AnnotationMax.Visible = False 'Hide the annotation
 
