@@ -64,8 +64,9 @@ Public Class MultiCursorsTests
     Public Sub ButtonSwitchesBothCursorsBetweenFloatingAndLocked()
         Using form = Start()
             Dim button = Find(Of AxAdvButton)(form, "AdvBtnCtrl1")
+            ' Whatever the button shows first, it is switched on through the program's handler.
             If button.Value Then Press(button)
-            If Not button.Value Then Press(button)
+            Press(button)
             For i = 0 To 1
                 Assert.Equal(AdvCursorSnapMode.advSnapFloating, Graph(form).Cursors.Item(i).SnapMode)
             Next
