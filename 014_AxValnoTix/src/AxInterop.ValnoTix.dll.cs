@@ -16,7 +16,7 @@ namespace AxValnoTix
     {
         private ValnoTix.ISelnoviaThermo ocx;
         private AxAdvThermoEventMulticaster eventMulticaster;
-        private System.Windows.Forms.AxHost.ConnectionPointCookie cookie;
+        private AxHost.ConnectionPointCookie cookie;
 
         /// <summary>
         /// The CLSID passed to the base constructor must match the ClsidAttribute above, or AxHost
@@ -435,7 +435,7 @@ namespace AxValnoTix
             try
             {
                 this.eventMulticaster = new AxAdvThermoEventMulticaster(this);
-                this.cookie = new System.Windows.Forms.AxHost.ConnectionPointCookie(this.ocx, this.eventMulticaster, typeof(ValnoTix._ISelnoviaThermoEvents));
+                this.cookie = new AxHost.ConnectionPointCookie(this.ocx, this.eventMulticaster, typeof(ValnoTix._ISelnoviaThermoEvents));
             }
             catch (Exception)
             {

@@ -54,26 +54,32 @@ namespace SoftAO.Tests
             }
         }
 
-        /// <summary>Runs the action, pressing OK on every message box it shows; returns the boxes' texts.</summary>
+        private static readonly List<string> shown = new List<string>();
+
+        /// <summary>While the form is open, presses OK on every message box shown, as a user would, keeping its text.</summary>
+        public static void AnswerMessageBoxes(Form form)
+        {
+            var timer = new Timer { Interval = 50 };
+            timer.Tick += (s, e) =>
+            {
+                foreach (Form box in Application.OpenForms.Cast<Form>().Where(f => f.Modal).ToArray())
+                {
+                    FieldInfo text = box.GetType().GetField("msgbox_text", BindingFlags.NonPublic | BindingFlags.Instance);
+                    shown.Add(text != null ? (string)text.GetValue(box) : box.Text);
+                    box.DialogResult = DialogResult.OK;
+                }
+            };
+            form.Disposed += (s, e) => timer.Dispose();
+            timer.Start();
+        }
+
+        /// <summary>Runs the action; returns the texts of the message boxes it showed.</summary>
         public static List<string> Answering(Action action)
         {
-            var texts = new List<string>();
-            using (var timer = new Timer { Interval = 50 })
-            {
-                timer.Tick += (s, e) =>
-                {
-                    foreach (Form box in Application.OpenForms.Cast<Form>().Where(f => f.Modal).ToArray())
-                    {
-                        FieldInfo text = box.GetType().GetField("msgbox_text", BindingFlags.NonPublic | BindingFlags.Instance);
-                        texts.Add(text != null ? (string)text.GetValue(box) : box.Text);
-                        box.DialogResult = DialogResult.OK;
-                    }
-                };
-                timer.Start();
-                action();
-                Application.DoEvents();
-            }
-            return texts;
+            shown.Clear();
+            action();
+            Application.DoEvents();
+            return new List<string>(shown);
         }
     }
 }

@@ -11,6 +11,7 @@ namespace SoftAO.Tests
         private static frmMain Start(bool select = true)
         {
             var form = new frmMain();
+            AnswerMessageBoxes(form);
             form.Show();
             Application.DoEvents();
             if (select)

@@ -131,19 +131,19 @@ ErrHand:
         AdvSlider1.Maximum = 100 'Set slider 1 maximum to 100
         AdvSlider1.Minimum = 0 'Set slider 1 minimum to 0 
         AdvSlider1.Caption = "Celsius"
-        AdvSlider1.Pointers.Item(0).ControlMode = ADVADJUSTERLib.AdvPointerControlMode.adnDisplayOnly
+        AdvSlider1.Pointers.Item(0).ControlMode = ADVADJUSTERLib.AdvPointerControlMode.advIndicator
         AdvSlider2.Maximum = 212 'Set slider 2 maximum to 212
         AdvSlider2.Minimum = 32 'Set slider 2 minimum to 32 
         AdvSlider2.Caption = "Fahrenheit"
-        AdvSlider2.Pointers.Item(0).ControlMode = ADVADJUSTERLib.AdvPointerControlMode.adnDisplayOnly
+        AdvSlider2.Pointers.Item(0).ControlMode = ADVADJUSTERLib.AdvPointerControlMode.advIndicator
         AdvSlider3.Maximum = 373 'Set slider 3 maximum to 373
         AdvSlider3.Minimum = 273 'Set slider 3 minimum to 273 
         AdvSlider3.Caption = "Kelvin"
-        AdvSlider3.Pointers.Item(0).ControlMode = ADVADJUSTERLib.AdvPointerControlMode.adnDisplayOnly
+        AdvSlider3.Pointers.Item(0).ControlMode = ADVADJUSTERLib.AdvPointerControlMode.advIndicator
         AdvSlider4.Maximum = 671 'Set slider 4 maximum to 671
         AdvSlider4.Minimum = 491 'Set slider 4 minimum to 491
         AdvSlider4.Caption = "Rankine"
-        AdvSlider4.Pointers.Item(0).ControlMode = ADVADJUSTERLib.AdvPointerControlMode.adnDisplayOnly
+        AdvSlider4.Pointers.Item(0).ControlMode = ADVADJUSTERLib.AdvPointerControlMode.advIndicator
         If AdvThermo1.DeviceNumber > -1 Then
             Call GetProperties()
         End If
@@ -182,13 +182,13 @@ ErrHand:
 	''' </summary>
 	Private Sub Timer1_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer1.Tick
 		On Error GoTo ErrHand
-        AdvThermo1.TemperatureScale = ValnoTix.TemperatureScale.Ccelsius
+        AdvThermo1.TemperatureScale = ValnoTix.TemperatureScale.Celsius
         AdvSlider1.Value = AdvThermo1.Temperature
-        AdvThermo1.TemperatureScale = ValnoTix.TemperatureScale.Cfahrenheit
+        AdvThermo1.TemperatureScale = ValnoTix.TemperatureScale.Fahrenheit
         AdvSlider2.Value = AdvThermo1.Temperature
-        AdvThermo1.TemperatureScale = ValnoTix.TemperatureScale.Ckelvin
+        AdvThermo1.TemperatureScale = ValnoTix.TemperatureScale.Kelvin
         AdvSlider3.Value = AdvThermo1.Temperature
-        AdvThermo1.TemperatureScale = ValnoTix.TemperatureScale.Crankine
+        AdvThermo1.TemperatureScale = ValnoTix.TemperatureScale.Rankine
         AdvSlider4.Value = AdvThermo1.Temperature
 
         Exit Sub
