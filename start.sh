@@ -5,7 +5,7 @@ set -euo pipefail
 cd "$(dirname "$0")"
 folder="${1:?usage: ./start.sh <folder, e.g. 037_DOSoft>}"
 folder="${folder%/}"
-exe=$(find "$folder/src" -path '*/Debug/net48/*.exe' -not -name '*.vshost.exe' | head -n 1)
+exe=$(find "$folder/src" -path '*/bin/*/Debug/net48/*.exe' -not -name '*.vshost.exe' | head -n 1)
 [ -n "$exe" ] || { echo "no program built in $folder: run ./build-and-test.sh first" >&2; exit 1; }
 export MONO_IOMAP=all
 cd "$(dirname "$exe")"

@@ -472,7 +472,8 @@ namespace AI_SCAN
 		{
 			try
 			{
-				this.Dispose();
+				// Close, not Dispose: under Mono a dialog disposed in its own modal loop leaves the caller disabled.
+				this.Close();
 			}
 			catch(Exception except)
 			{

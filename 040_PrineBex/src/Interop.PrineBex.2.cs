@@ -85,6 +85,33 @@ namespace PrineBex {
     [ComConversionLossAttribute()]
     [TypeLibTypeAttribute(((short)(4160)))]
     public interface ISelnoviaAI {
+
+        /// <summary>
+        /// The properties the programs read and set: the device, the channel that ChannelNow
+        /// names, the scan, the bulk-acquisition settings and the last error.
+        /// </summary>
+        int DeviceNumber { get; set; }
+        string DeviceName { get; }
+        int Resolution { get; }
+        int ChannelMaxNumber { get; }
+        int ChannelNow { get; set; }
+        int ChannelSignalConnection { get; set; }
+        int ChannelOfExpansionBoard { get; set; }
+        string DataValueRange { get; }
+        float DataAnalog { get; }
+        int ChannelScanStart { get; set; }
+        int ChannelScanCount { get; set; }
+        double DataSampleRate { get; set; }
+        PacerSource DataPacerSource { get; set; }
+        DataReturnType DataReturnType { get; set; }
+        TraceTriggerMode TraceTriggerMode { get; set; }
+        TraceTriggerEdge TraceTriggerEdge { get; set; }
+        TraceTriggerSource TraceTriggerSource { get; set; }
+        double TraceTriggerDelayTime { get; set; }
+        double TraceTriggerValue { get; set; }
+        double TraceTriggerAboutModeAfterTime { get; set; }
+        int LastErrorCode { get; }
+        string LastErrorMessage { get; }
         
         [DispIdAttribute(3)]
         bool SelectDevice();
@@ -323,7 +350,6 @@ namespace PrineBex {
     /// Delegate class for OnTerminate event
     /// </summary>
     [ComVisibleAttribute(false)]
-    [TypeLibTypeAttribute(((short)(16)))]
     public delegate void _ISelnoviaAIEvents_OnTerminateEventHandler(
         [InAttribute()]
         [MarshalAs(UnmanagedType.Struct)]
@@ -336,7 +362,6 @@ namespace PrineBex {
     /// Delegate class for OnSecondHalfBulkDataReady event
     /// </summary>
     [ComVisibleAttribute(false)]
-    [TypeLibTypeAttribute(((short)(16)))]
     public delegate void _ISelnoviaAIEvents_OnSecondHalfBulkDataReadyEventHandler(
         [InAttribute()]
         [MarshalAs(UnmanagedType.Struct)]
@@ -349,7 +374,6 @@ namespace PrineBex {
     /// Delegate class for OnFirstHalfBulkDataReady event
     /// </summary>
     [ComVisibleAttribute(false)]
-    [TypeLibTypeAttribute(((short)(16)))]
     public delegate void _ISelnoviaAIEvents_OnFirstHalfBulkDataReadyEventHandler(
         [InAttribute()]
         [MarshalAs(UnmanagedType.Struct)]
@@ -362,13 +386,11 @@ namespace PrineBex {
     /// Delegate class for OnOverrun event
     /// </summary>
     [ComVisibleAttribute(false)]
-    [TypeLibTypeAttribute(((short)(16)))]
     public delegate void _ISelnoviaAIEvents_OnOverrunEventHandler();
     
     /// <summary>
     /// Delegate class for OnTimeOut event
     /// </summary>
-    [TypeLibTypeAttribute(((short)(16)))]
     [ComVisibleAttribute(false)]
     public delegate void _ISelnoviaAIEvents_OnTimeOutEventHandler();
     
@@ -376,7 +398,6 @@ namespace PrineBex {
     /// Delegate class for OnPartialBulkDataReady event
     /// </summary>
     [ComVisibleAttribute(false)]
-    [TypeLibTypeAttribute(((short)(16)))]
     public delegate void _ISelnoviaAIEvents_OnPartialBulkDataReadyEventHandler(
         [InAttribute()]
         [MarshalAs(UnmanagedType.Struct)]
@@ -385,7 +406,6 @@ namespace PrineBex {
     /// <summary>
     /// Delegate class for OnDeviceRemoved event
     /// </summary>
-    [TypeLibTypeAttribute(((short)(16)))]
     [ComVisibleAttribute(false)]
     public delegate void _ISelnoviaAIEvents_OnDeviceRemovedEventHandler(int DeviceNumber);
 

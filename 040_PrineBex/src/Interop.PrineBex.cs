@@ -2,6 +2,18 @@ namespace PrineBex {
     using System.Runtime.CompilerServices;
     using System.Runtime.InteropServices;
     using System;
+    // The control's interface and its events stand here under their short names; they are the
+    // same interface and delegates as ISelnoviaAI and _ISelnoviaAIEvents* (one IID).
+    using IAdvAI = PrineBex.ISelnoviaAI;
+    using _IAdvAIEvents = PrineBex._ISelnoviaAIEvents;
+    using _IAdvAIEvents_Event = PrineBex._ISelnoviaAIEvents_Event;
+    using _IAdvAIEvents_OnDeviceRemovedEventHandler = PrineBex._ISelnoviaAIEvents_OnDeviceRemovedEventHandler;
+    using _IAdvAIEvents_OnPartialBulkDataReadyEventHandler = PrineBex._ISelnoviaAIEvents_OnPartialBulkDataReadyEventHandler;
+    using _IAdvAIEvents_OnTimeOutEventHandler = PrineBex._ISelnoviaAIEvents_OnTimeOutEventHandler;
+    using _IAdvAIEvents_OnOverrunEventHandler = PrineBex._ISelnoviaAIEvents_OnOverrunEventHandler;
+    using _IAdvAIEvents_OnFirstHalfBulkDataReadyEventHandler = PrineBex._ISelnoviaAIEvents_OnFirstHalfBulkDataReadyEventHandler;
+    using _IAdvAIEvents_OnSecondHalfBulkDataReadyEventHandler = PrineBex._ISelnoviaAIEvents_OnSecondHalfBulkDataReadyEventHandler;
+    using _IAdvAIEvents_OnTerminateEventHandler = PrineBex._ISelnoviaAIEvents_OnTerminateEventHandler;
     
     /// <summary>
     ///An enumeration describes return code</summary>
@@ -348,7 +360,7 @@ namespace PrineBex {
     ///    type &quot;AdvAI&quot; with the closest matching parameter signatures, and every event of the default event interface of
     ///    an object of type &quot;AdvAI&quot;.</summary>
     [ComImport(), ClassInterfaceAttribute(ClassInterfaceType.None), ComSourceInterfacesAttribute("PrineBex._IAdvAIEvents\0\0"), TypeLibTypeAttribute(TypeLibTypeFlags.FCanCreate), GuidAttribute("81465C68-D232-4C7D-8124-D16EEED272D2")]
-    public class AdvAIClass : IAdvAI, AdvAI, _IAdvAIEvents_Event {
+    public partial class AdvAIClass : IAdvAI, AdvAI, _IAdvAIEvents_Event {
         
         /// <summary>
         /// Returns false when no device is selected; other calls then fail with NoDeviceOpened.

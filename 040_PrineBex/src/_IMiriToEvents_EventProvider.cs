@@ -1,5 +1,15 @@
 using System;
 using System.Runtime.InteropServices;
+// _IMiriToEvents is _ISelnoviaAIEvents again (same IID 5654D9C0-156F-4041-899B-29128D74393B).
+using _IMiriToEvents_Event = PrineBex._ISelnoviaAIEvents_Event;
+using _IMiriToEvents_SinkHelper = PrineBex._IAdvAIEvents_SinkHelper;
+using _IMiriToEvents_OnDeviceRemovedEventHandler = PrineBex._ISelnoviaAIEvents_OnDeviceRemovedEventHandler;
+using _IMiriToEvents_OnPartialBulkDataReadyEventHandler = PrineBex._ISelnoviaAIEvents_OnPartialBulkDataReadyEventHandler;
+using _IMiriToEvents_OnTimeOutEventHandler = PrineBex._ISelnoviaAIEvents_OnTimeOutEventHandler;
+using _IMiriToEvents_OnOverrunEventHandler = PrineBex._ISelnoviaAIEvents_OnOverrunEventHandler;
+using _IMiriToEvents_OnFirstHalfBulkDataReadyEventHandler = PrineBex._ISelnoviaAIEvents_OnFirstHalfBulkDataReadyEventHandler;
+using _IMiriToEvents_OnSecondHalfBulkDataReadyEventHandler = PrineBex._ISelnoviaAIEvents_OnSecondHalfBulkDataReadyEventHandler;
+using _IMiriToEvents_OnTerminateEventHandler = PrineBex._ISelnoviaAIEvents_OnTerminateEventHandler;
 
 namespace PrineBex
 {
