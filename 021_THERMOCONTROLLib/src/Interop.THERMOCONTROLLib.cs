@@ -140,7 +140,7 @@ namespace THERMOCONTROLLib
     }
     public void Dispose()
     {
-      this.Finalize();
+      Cleanup();
       System.GC.SuppressFinalize(((object)(this)));
     }
   }

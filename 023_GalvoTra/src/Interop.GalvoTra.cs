@@ -75,6 +75,10 @@ namespace GalvoTra
         /// </summary>
         [DispId(-552), MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void AboutBox();
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void add_OnDataReady(_IAdvCounterEvents_OnDataReadyEventHandler pDelegate);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern void remove_OnDataReady(_IAdvCounterEvents_OnDataReadyEventHandler pDelegate);
     }
 
     [Guid("D0BF1D43-1546-428E-84F3-B8BF88F3EF4A")]

@@ -121,7 +121,7 @@ namespace GalvoTra
         
         public void Dispose()
         {
-            Finalize();
+            Cleanup();
             System.GC.SuppressFinalize(this);
         }
     }
