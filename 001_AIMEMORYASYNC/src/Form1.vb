@@ -54,7 +54,8 @@ Public Class Form1
             axAICtrl.TraceTriggerEdge = CType(cmbTriggerEdge.SelectedIndex, PrineBex.TraceTriggerEdge)
             axAICtrl.TraceTriggerSource = CType(cmbTriggerSource.SelectedIndex, PrineBex.TraceTriggerSource)
             axAICtrl.DataPacerSource = CType(cmbPacerSource.SelectedIndex, PrineBex.PacerSource)
-            axAICtrl.DataReturnType = CType(cmbDataReturnType.SelectedIndex, PrineBex.DataReturnType)
+            ' The return-type list has no "Nothing" (0), so its index is the return type less one.
+            axAICtrl.DataReturnType = CType(cmbDataReturnType.SelectedIndex + 1, PrineBex.DataReturnType)
 
             axAICtrl.TraceTriggerDelayTime = CType(txtTriggerDelayTime.Text, Double)
             axAICtrl.TraceTriggerAboutModeAfterTime = CType(txtTriggerAfterTime.Text, Double)
@@ -130,12 +131,12 @@ Public Class Form1
         labResolution.Text = axAICtrl.Resolution.ToString
 
         ' This is the reverse mapping: the control's enum values are used directly as combo
-        ' indexes, under the same ordering rule.
+        ' indexes, under the same ordering rule (the return type less one).
         cmbTriggerMode.SelectedIndex = axAICtrl.TraceTriggerMode
         cmbTriggerEdge.SelectedIndex = axAICtrl.TraceTriggerEdge
         cmbTriggerSource.SelectedIndex = axAICtrl.TraceTriggerSource
         cmbPacerSource.SelectedIndex = axAICtrl.DataPacerSource
-        cmbDataReturnType.SelectedIndex = axAICtrl.DataReturnType
+        cmbDataReturnType.SelectedIndex = axAICtrl.DataReturnType - 1
 
         txtTriggerDelayTime.Text = axAICtrl.TraceTriggerDelayTime.ToString
         txtTriggerAfterTime.Text = axAICtrl.TraceTriggerAboutModeAfterTime.ToString
@@ -150,7 +151,7 @@ Public Class Form1
         cmbDataReturnType.SelectedIndex = 2
 
     End Sub
-    Private Sub axAICtrl_OnFirstHalfBulkDataReady(ByVal sender As Object, ByVal e As AxPrineBex._IAdvAIEvents_OnFirstHalfBulkDataReadyEvent) Handles axAICtrl.OnFirstHalfBulkDataReady
+    Private Sub axAICtrl_OnFirstHalfBulkDataReady(ByVal sender As Object, ByVal e As AxPrineBex._ISelnoviaAIEvents_OnFirstHalfBulkDataReadyEvent) Handles axAICtrl.OnFirstHalfBulkDataReady
 
         Dim dataCount As Long = e.dataCount
         Dim dataDigital As Object = e.digitalArray
@@ -193,7 +194,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub axAICtrl_OnSecondHalfBulkDataReady(ByVal sender As Object, ByVal e As AxPrineBex._IAdvAIEvents_OnSecondHalfBulkDataReadyEvent) Handles axAICtrl.OnSecondHalfBulkDataReady
+    Private Sub axAICtrl_OnSecondHalfBulkDataReady(ByVal sender As Object, ByVal e As AxPrineBex._ISelnoviaAIEvents_OnSecondHalfBulkDataReadyEvent) Handles axAICtrl.OnSecondHalfBulkDataReady
 
         Dim dataDigital As Object = e.digitalArray
         Dim dataAnalog As Object = e.analogArray
@@ -229,7 +230,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub axAICtrl_OnTerminate(ByVal sender As Object, ByVal e As AxPrineBex._IAdvAIEvents_OnTerminateEvent) Handles axAICtrl.OnTerminate
+    Private Sub axAICtrl_OnTerminate(ByVal sender As Object, ByVal e As AxPrineBex._ISelnoviaAIEvents_OnTerminateEvent) Handles axAICtrl.OnTerminate
 
         Dim dataDigital As Object = e.digitalArray
         Dim dataAnalog As Object = e.analogArray

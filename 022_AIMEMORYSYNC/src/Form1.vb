@@ -78,7 +78,7 @@ Public Class Form1
 
             ' Raw values are requested so they can be shown in hex; voltages are derived from them
             ' afterwards.
-            axAICtrl.DataReturnType = PrineBex.DataReturnType.DIGITAL_DATA
+            axAICtrl.DataReturnType = PrineBex.DataReturnType.DigitalValue
 
             ' Blocks until the samples are in memory, and returns the count actually acquired,
             ' which replaces the requested count and is shown back in the Data Count box.
