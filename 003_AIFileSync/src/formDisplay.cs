@@ -71,11 +71,12 @@ namespace AIFileSync
 		#endregion
 
 		/// <summary>
-		/// Disposing the form also closes it. A closed form cannot be shown again.
+		/// Closing a modeless form also disposes it, so it cannot be shown again; a modal one is only
+		/// hidden (under Mono, Dispose in its own modal loop left the caller disabled or waiting).
 		/// </summary>
 		private void On_BtnExit_Clicked(object sender, System.EventArgs e)
 		{
-			this.Dispose();
+			this.Close();
 		}
 
     /// <summary>

@@ -174,7 +174,7 @@ Public Class Form1
 
 #Region " AdvagnedIO Events "
 
-    Private Sub axAIControl1_OnTerminate(ByVal sender As System.Object, ByVal e As AxPrineBex._IAdvAIEvents_OnTerminateEvent) Handles axAIControl1.OnTerminate
+    Private Sub axAIControl1_OnTerminate(ByVal sender As System.Object, ByVal e As AxPrineBex._ISelnoviaAIEvents_OnTerminateEvent) Handles axAIControl1.OnTerminate
         ' Runs when a capture ends. rawFileName holds the file picked in the last Start, and the
         ' text file goes beside it with ".dat" replaced by ".txt", e.g. AIRawData.dat becomes
         ' AIRawData.txt.
