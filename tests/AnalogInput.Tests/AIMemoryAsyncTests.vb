@@ -153,7 +153,7 @@ Public Class AIMemoryAsyncTests
         Try
             Dim seen = Watch(form)
             Find(Of CheckBox)(form, "chkCylic").Checked = True
-            Type(form, "txtCount", "200")
+            Type(form, "txtCount", "400")
             Click(form, "cmdStart")
             Assert.True(WaitFor(Function() seen.Count >= 5))
             Assert.Equal({"LowHalf", "HighHalf", "LowHalf", "HighHalf", "LowHalf"}, seen.Take(5).Select(Function(s) s.Status))
@@ -176,7 +176,7 @@ Public Class AIMemoryAsyncTests
         Try
             Dim seen = Watch(form)
             Find(Of CheckBox)(form, "chkCylic").Checked = True
-            Type(form, "txtCount", "200")
+            Type(form, "txtCount", "400")
             For Each stopIt In {Sub() Click(form.frmDisp, "cmdStop"), Sub() form.frmDisp.Close()}
                 seen.Clear()
                 Click(form, "cmdStart")
@@ -202,11 +202,11 @@ Public Class AIMemoryAsyncTests
         Try
             Dim seen = Watch(form)
             Find(Of CheckBox)(form, "chkCylic").Checked = True
-            Type(form, "txtCount", "200")
+            Type(form, "txtCount", "400")
             Click(form, "cmdStart")
             Assert.True(WaitFor(Function() seen.Count >= 1))
-            ' The UI thread is kept busy for more than a whole buffer (200 samples at 1000 S/s).
-            Threading.Thread.Sleep(300)
+            ' The UI thread is kept busy for more than a whole buffer (400 samples at 1000 S/s).
+            Threading.Thread.Sleep(600)
             Assert.True(WaitFor(Function() seen.Any(Function(s) s.Status = "Overrun")))
             Assert.Equal("1", seen.First(Function(s) s.Status = "Overrun").Overrun)
         Finally
