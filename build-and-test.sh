@@ -1,22 +1,23 @@
 #!/usr/bin/env bash
-# Builds every project of Examples.sln, then runs each test assembly under Mono (with Xvfb when no
+# Builds every project of Examples.sln, then runs each test assembly under Mono (in one Xvfb when no
 # display is set) and ends with one line: "N passed, N failed".
 set -uo pipefail
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
 
-dotnet build Examples.sln -nologo -v:q -clp:ErrorsOnly || { echo "0 passed, 1 failed (the build failed)"; exit 1; }
+if [ "${1:-}" != "--tests-only" ]; then
+  dotnet build Examples.sln -nologo -v:q -clp:ErrorsOnly || { echo "0 passed, 1 failed (the build failed)"; exit 1; }
+  if [ -z "${DISPLAY:-}" ]; then exec xvfb-run -a -s "-screen 0 1280x1024x24" "$0" --tests-only; fi
+fi
 
 packages="${NUGET_PACKAGES:-$HOME/.nuget/packages}"
 runner="$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
-display=()
-if [ -z "${DISPLAY:-}" ]; then display=(xvfb-run -a -s "-screen 0 1280x1024x24"); fi
 
 passed=0 failed=0
 rm -rf .test-results && mkdir -p .test-results
 for dll in tests/*/bin/*/Debug/net48/*.Tests.dll; do
   name=$(basename "$dll" .dll)
-  "${display[@]}" mono "$runner" "$dll" -parallel none -nologo -xml ".test-results/$name.xml"
+  timeout 900 mono "$runner" "$dll" -parallel none -nologo -xml ".test-results/$name.xml"
   if [ -f ".test-results/$name.xml" ]; then
     read -r total fail err < <(python3 - ".test-results/$name.xml" <<'PY'
 import sys, xml.etree.ElementTree as ET
