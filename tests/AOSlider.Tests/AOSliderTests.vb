@@ -117,14 +117,14 @@ Public Class AOSliderTests
 
     <Fact>
     Public Sub UpdateSetsTheRangeAndRescalesThatChannelsSlider()
-        Using form = Start(), boxes As New MessageBoxes(form)
+        Using form = Start(), answered As New Dialogs()
             Click(form, "btnSelectDevice")
             Dim before = Range(form, 0)
             Find(Of ComboBox)(form, "cmbCurrentChannel").SelectedIndex = 1
             Type(form, "txtLowRange", "-5")
             Type(form, "txtHighRange", "5")
             Click(form, "btnUpdate")
-            Assert.Equal({"Set parameters ok"}, boxes.Texts)
+            Assert.Equal({"Set parameters ok"}, answered.Messages)
             Assert.Equal({-5.0, 5.0}, Range(form, 1))
             Assert.Equal(Range(form, 1), {CDbl(Slider(form, "AdvSlider2").Minimum), CDbl(Slider(form, "AdvSlider2").Maximum)})
             Assert.Equal(before, Range(form, 0))
@@ -134,7 +134,7 @@ Public Class AOSliderTests
 
     <Fact>
     Public Sub NonNumericRangeIsRefusedWithItsMessage()
-        Using form = Start(), boxes As New MessageBoxes(form)
+        Using form = Start(), answered As New Dialogs()
             Click(form, "btnSelectDevice")
             Dim before = Range(form, 0)
             Type(form, "txtLowRange", "low")
@@ -142,7 +142,7 @@ Public Class AOSliderTests
             Type(form, "txtLowRange", "0")
             Type(form, "txtHighRange", "")
             Click(form, "btnUpdate")
-            Assert.Equal({"LowRange error", "HighRange error"}, boxes.Texts)
+            Assert.Equal({"LowRange error", "HighRange error"}, answered.Messages)
             Assert.Equal(before, Range(form, 0))
             Assert.Equal(before, {CDbl(Slider(form, "AdvSlider1").Minimum), CDbl(Slider(form, "AdvSlider1").Maximum)})
         End Using

@@ -1,8 +1,8 @@
 Imports System.Reflection
 
 ''' <summary>
-''' What the shared FormDriver lacks for this program: typing key by key through the box's KeyPress
-''' handlers, leaving a box, and answering the message boxes the program shows.
+''' What the shared FormDriver and Dialogs lack for this program: typing key by key through the box's
+''' KeyPress handlers, leaving a box, and the texts of the message boxes one action shows.
 ''' </summary>
 Public Module UserActions
 
@@ -24,29 +24,21 @@ Public Module UserActions
         Application.DoEvents()
     End Sub
 
-    Private ReadOnly shown As New List(Of String)
+    Private answered As Dialogs
 
     ''' <summary>While the form is open, presses OK on every message box shown, as a user would, keeping its text.</summary>
     Public Sub AnswerMessageBoxes(form As Form)
-        Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick,
-            Sub()
-                For Each box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToArray()
-                    Dim text = box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                    shown.Add(If(text IsNot Nothing, CStr(text.GetValue(box)), box.Text))
-                    box.DialogResult = DialogResult.OK
-                Next
-            End Sub
-        AddHandler form.Disposed, Sub() timer.Dispose()
-        timer.Start()
+        Dim dialogs As New Dialogs()
+        answered = dialogs
+        AddHandler form.Disposed, Sub() dialogs.Dispose()
     End Sub
 
     ''' <summary>Runs the action; returns the texts of the message boxes it showed.</summary>
     Public Function Answering(action As Action) As List(Of String)
-        shown.Clear()
+        answered.Messages.Clear()
         action()
         Application.DoEvents()
-        Return New List(Of String)(shown)
+        Return New List(Of String)(answered.Messages)
     End Function
 
 End Module
