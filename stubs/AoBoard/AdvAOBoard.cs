@@ -126,46 +126,29 @@ namespace StandIn
         public bool GetValueRange(int channel, out double boundaryLow, out double boundaryHigh)
         {
             boundaryLow = boundaryHigh = 0;
-            if (channel < 0 || channel >= ChannelCount)
-            {
-                return Fail("AO channel " + channel + " does not exist.");
-            }
+            Check(channel >= 0 && channel < ChannelCount, ErrorCode.InvalidAOChannel, "AO channel " + channel + " does not exist.");
             boundaryLow = channels[channel].Low;
             boundaryHigh = channels[channel].High;
-            Clear();
             return true;
         }
 
         /// <summary>Sets the range of the channel's present output type; it must be one the board offers for that type.</summary>
         public bool SetValueRange(int channel, double boundaryLow, double boundaryHigh)
         {
-            if (channel < 0 || channel >= ChannelCount)
-            {
-                return Fail("AO channel " + channel + " does not exist.");
-            }
+            Check(channel >= 0 && channel < ChannelCount, ErrorCode.InvalidAOChannel, "AO channel " + channel + " does not exist.");
             Channel c = channels[channel];
             double[] range = Array.Find(Ranges[c.Physics], r => r[0] == boundaryLow && r[1] == boundaryHigh);
-            if (range == null)
-            {
-                return Fail("The board has no " + (DataPhysicsType)c.Physics + " range " + boundaryLow + " ~ " + boundaryHigh + ".");
-            }
+            Check(range != null, ErrorCode.InvalidValueRange, "The board has no " + (DataPhysicsType)c.Physics + " range " + boundaryLow + " ~ " + boundaryHigh + ".");
             c.Range[c.Physics] = range;
-            Clear();
             return true;
         }
 
-        private bool Fail(string message)
-        {
-            LastErrorMessage = message;
-            return false;
-        }
-
-        /// <summary>A property put that is refused fails as COM reports it to the wrapper: with an exception.</summary>
+        /// <summary>A call or property put that is refused fails as COM reports it to the wrapper: with an exception.</summary>
         private void Check(bool ok, ErrorCode code, string message)
         {
             if (!ok)
             {
-                Fail(message);
+                LastErrorMessage = message;
                 throw new COMException(message, unchecked((int)0x80040200) + (int)code);
             }
             Clear();

@@ -133,7 +133,7 @@ Public Class AOSliderTests
     End Sub
 
     <Fact>
-    Public Sub NonNumericRangeIsRefusedWithItsMessage()
+    Public Sub NonNumericRangeOrOneTheBoardLacksIsRefusedWithItsMessage()
         Using form = Start(), answered As New Dialogs()
             Click(form, "btnSelectDevice")
             Dim before = Range(form, 0)
@@ -142,7 +142,10 @@ Public Class AOSliderTests
             Type(form, "txtLowRange", "0")
             Type(form, "txtHighRange", "")
             Click(form, "btnUpdate")
-            Assert.Equal({"LowRange error", "HighRange error"}, answered.Messages)
+            Type(form, "txtHighRange", "7")
+            Click(form, "btnUpdate")
+            Assert.NotEqual("", Board(form).LastErrorMessage)
+            Assert.Equal({"LowRange error", "HighRange error", Board(form).LastErrorMessage}, answered.Messages)
             Assert.Equal(before, Range(form, 0))
             Assert.Equal(before, {CDbl(Slider(form, "AdvSlider1").Minimum), CDbl(Slider(form, "AdvSlider1").Maximum)})
         End Using

@@ -108,7 +108,7 @@ namespace SoftAO.Tests
                 Assert.Equal(new[] { "Pacer Rate error!" }, Answering(() => Click(form, "btnUpdate")));
                 Type(form, "txtLowRange", "0");
                 Type(form, "txtHighRange", "7");
-                Assert.Empty(Answering(() => Click(form, "btnUpdate")));
+                Assert.Equal(new[] { "Set Parameters Error!" }, Answering(() => Click(form, "btnUpdate")));
                 Assert.Equal(before, Range(form, 0));
                 Assert.Equal(before.high.ToString(), Read(form, "txtHighRange"));
             }
