@@ -1,12 +1,12 @@
 #!/usr/bin/env bash
-# Builds every project of Examples.sln, then runs each test assembly under Mono (in one Xvfb when no
+# Builds every project of Examples.slnx, then runs each test assembly under Mono (in one Xvfb when no
 # display is set) and ends with one line: "N passed, N failed".
 set -uo pipefail
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
 
 if [ "${1:-}" != "--tests-only" ]; then
-  dotnet build Examples.sln -nologo -v:q -clp:ErrorsOnly || { echo "0 passed, 1 failed (the build failed)"; exit 1; }
+  dotnet build Examples.slnx -nologo -v:q -clp:ErrorsOnly || { echo "0 passed, 1 failed (the build failed)"; exit 1; }
   if [ -z "${DISPLAY:-}" ]; then exec xvfb-run -a -s "-screen 0 1280x1024x24" "$0" --tests-only; fi
 fi
 
