@@ -72,7 +72,7 @@ namespace StandIn
             get { return channelNow; }
             set
             {
-                Check(value >= 0 && value < ChannelCount, ErrorCode.InvalidAOChannel, "AO channel " + value + " does not exist.");
+                CheckChannel(value);
                 channelNow = value;
             }
         }
@@ -125,8 +125,7 @@ namespace StandIn
 
         public bool GetValueRange(int channel, out double boundaryLow, out double boundaryHigh)
         {
-            boundaryLow = boundaryHigh = 0;
-            Check(channel >= 0 && channel < ChannelCount, ErrorCode.InvalidAOChannel, "AO channel " + channel + " does not exist.");
+            CheckChannel(channel);
             boundaryLow = channels[channel].Low;
             boundaryHigh = channels[channel].High;
             return true;
@@ -135,12 +134,17 @@ namespace StandIn
         /// <summary>Sets the range of the channel's present output type; it must be one the board offers for that type.</summary>
         public bool SetValueRange(int channel, double boundaryLow, double boundaryHigh)
         {
-            Check(channel >= 0 && channel < ChannelCount, ErrorCode.InvalidAOChannel, "AO channel " + channel + " does not exist.");
+            CheckChannel(channel);
             Channel c = channels[channel];
             double[] range = Array.Find(Ranges[c.Physics], r => r[0] == boundaryLow && r[1] == boundaryHigh);
             Check(range != null, ErrorCode.InvalidValueRange, "The board has no " + (DataPhysicsType)c.Physics + " range " + boundaryLow + " ~ " + boundaryHigh + ".");
             c.Range[c.Physics] = range;
             return true;
+        }
+
+        private void CheckChannel(int channel)
+        {
+            Check(channel >= 0 && channel < ChannelCount, ErrorCode.InvalidAOChannel, "AO channel " + channel + " does not exist.");
         }
 
         /// <summary>A call or property put that is refused fails as COM reports it to the wrapper: with an exception.</summary>
