@@ -473,6 +473,7 @@ namespace SoftAO
 		{
 			int pos, point=0; 
 			bool flag = false;
+			bool digit = false;
 
 			// Empty text is not numeric, so the callers show their error message.
 			if ( Text.Length == 0 )
@@ -488,6 +489,7 @@ namespace SoftAO
 					case '3': case '4': case '5': 
 					case '6': case '7': case '8': 
 					case '9':                       
+						digit = true;
 						break;
 
 					case '.':
@@ -510,7 +512,7 @@ namespace SoftAO
 						return false;
 				}
 			}
-			return true;
+			return digit;
 		}
 
 		/// <summary>

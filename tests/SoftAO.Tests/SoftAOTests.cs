@@ -104,8 +104,11 @@ namespace SoftAO.Tests
             using (var form = Start())
             {
                 var before = Range(form, 0);
-                Type(form, "txtLowRange", "x1");
-                Assert.Equal(new[] { "Pacer Rate error!" }, Answering(() => Click(form, "btnUpdate")));
+                foreach (string text in new[] { "x1", "-" })
+                {
+                    Type(form, "txtLowRange", text);
+                    Assert.Equal(new[] { "Pacer Rate error!" }, Answering(() => Click(form, "btnUpdate")));
+                }
                 Type(form, "txtLowRange", "0");
                 Type(form, "txtHighRange", "7");
                 Assert.Equal(new[] { "Set Parameters Error!" }, Answering(() => Click(form, "btnUpdate")));
