@@ -518,20 +518,29 @@ namespace AO_Slider
 				CurrentType.Checked = false;
 			}
     
-			// Same write-and-read-back probe for the external reference. It is outside any try, so
-			// a throw here reaches the caller's catch.
-			nOldSetting = axAdvAO1.DataReferenceSource;
-			axAdvAO1.DataReferenceSource = 1;
-			if (axAdvAO1.DataReferenceSource == 0)
+			// Same write-and-read-back probe for the external reference. If the control throws,
+			// only the internal reference is offered.
+			try
+			{
+				nOldSetting = axAdvAO1.DataReferenceSource;
+				axAdvAO1.DataReferenceSource = 1;
+				if (axAdvAO1.DataReferenceSource == 0)
+				{
+					EnableDataReference(false);
+					Internal.Checked = true;
+					External.Checked = false;
+				}
+				else
+				{
+					EnableDataReference(true);
+					axAdvAO1.DataReferenceSource = Convert.ToInt32(nOldSetting);
+				}
+			}
+			catch
 			{
 				EnableDataReference(false);
 				Internal.Checked = true;
 				External.Checked = false;
-			}
-			else
-			{
-				EnableDataReference(true);
-				axAdvAO1.DataReferenceSource = Convert.ToInt32(nOldSetting);
 			}
 
 			axAdvSlider1.Axis.Maximum = High;
@@ -543,6 +552,7 @@ namespace AO_Slider
 				axAdvAO1.GetValueRange(1, out Low, out High);
 				axAdvSlider2.Axis.Maximum = High;
 				axAdvSlider2.Axis.Minimum = Low;
+				axAdvSlider2.Enabled = true;
 			}
 			else
 				axAdvSlider2.Enabled = false;
@@ -654,7 +664,7 @@ namespace AO_Slider
 			catch
 			{
 				MessageBox.Show("Invalid data value range!");
-				nUpdCha = Convert.ToInt32(CurrentChannel.Text);
+				nUpdCha = axAdvAO1.ChannelNow;
 				axAdvAO1.GetValueRange(nUpdCha, out Low, out High);
 				LowRange.Text = Convert.ToString(Low);
 				HighRange.Text = Convert.ToString(High);
@@ -704,10 +714,12 @@ namespace AO_Slider
 
 			axAdvLED1.Value = axAdvSlider1.Value;
 			num = Convert.ToDouble(axAdvSlider1.Value);
-			// ChannelNow must be set before DataAnalog so the value goes to channel 0. It stays on
-			// channel 0 afterwards.
+			// ChannelNow must be set before DataAnalog so the value goes to channel 0. The
+			// previous channel is restored afterwards.
+			int nOldChannel = axAdvAO1.ChannelNow;
 			axAdvAO1.ChannelNow = 0;
 			axAdvAO1.DataAnalog = num;
+			axAdvAO1.ChannelNow = nOldChannel;
 		}
 
 		private void axAdvSlider2_PointerValueChanged(object sender, AxADVADJUSTERLib._IAdvSliderEvents_PointerValueChangedEvent e)
@@ -720,8 +732,10 @@ namespace AO_Slider
 			// written to the device.
 			if (nChannelCount == 2)
 			{
+				int nOldChannel = axAdvAO1.ChannelNow;
 				axAdvAO1.ChannelNow = 1;  
 				axAdvAO1.DataAnalog = num;
+				axAdvAO1.ChannelNow = nOldChannel;
 			}
 		}
 
