@@ -54,7 +54,7 @@ namespace ADVADJUSTERLib
 			{
 				// Count is read before RemoveAt, so a value of 1 below means the list has just
 				// become empty.
-				int eventSinkCount = m_aEventSinkHelpers.Count;
+				int eventSinkCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 				int eventSinkInstance = 0;
 				while (eventSinkInstance < eventSinkCount)
 				{
@@ -122,7 +122,7 @@ namespace ADVADJUSTERLib
 			Monitor.Enter(this);
 			try
 			{
-				int eventSinkCount = m_aEventSinkHelpers.Count;
+				int eventSinkCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 				int eventSinkInstance = 0;
 				while (eventSinkInstance < eventSinkCount)
 				{
@@ -182,7 +182,7 @@ namespace ADVADJUSTERLib
 			Monitor.Enter(this);
 			try
 			{
-				int eventSinkCount = m_aEventSinkHelpers.Count;
+				int eventSinkCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 				int eventSinkInstance = 0;
 				while (eventSinkInstance < eventSinkCount)
 				{
@@ -242,7 +242,7 @@ namespace ADVADJUSTERLib
 			Monitor.Enter(this);
 			try
 			{
-				int eventSinkCount = m_aEventSinkHelpers.Count;
+				int eventSinkCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 				int eventSinkInstance = 0;
 				while (eventSinkInstance < eventSinkCount)
 				{
@@ -302,7 +302,7 @@ namespace ADVADJUSTERLib
 			Monitor.Enter(this);
 			try
 			{
-				int eventSinkCount = m_aEventSinkHelpers.Count;
+				int eventSinkCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 				int eventSinkInstance = 0;
 				while (eventSinkInstance < eventSinkCount)
 				{
@@ -362,7 +362,7 @@ namespace ADVADJUSTERLib
 			Monitor.Enter(this);
 			try
 			{
-				int eventSinkCount = m_aEventSinkHelpers.Count;
+				int eventSinkCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 				int eventSinkInstance = 0;
 				while (eventSinkInstance < eventSinkCount)
 				{
@@ -422,7 +422,7 @@ namespace ADVADJUSTERLib
 			Monitor.Enter(this);
 			try
 			{
-				int eventSinkCount = m_aEventSinkHelpers.Count;
+				int eventSinkCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 				int eventSinkInstance = 0;
 				while (eventSinkInstance < eventSinkCount)
 				{
@@ -557,7 +557,7 @@ namespace ADVADJUSTERLib
 			try
 			{
 				// Read before RemoveAt, so a value of 1 below means the last sink is going.
-				int eventSinkCount = m_aEventSinkHelpers.Count;
+				int eventSinkCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 				int eventSinkInstance = 0;
 				while (eventSinkInstance < eventSinkCount)
 				{
@@ -619,7 +619,7 @@ namespace ADVADJUSTERLib
 			Monitor.Enter(this);
 			try
 			{
-				int eventSinkCount = m_aEventSinkHelpers.Count;
+				int eventSinkCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 				int eventSinkInstance = 0;
 				while (eventSinkInstance < eventSinkCount)
 				{
@@ -679,7 +679,7 @@ namespace ADVADJUSTERLib
 			Monitor.Enter(this);
 			try
 			{
-				int eventSinkCount = m_aEventSinkHelpers.Count;
+				int eventSinkCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 				int eventSinkInstance = 0;
 				while (eventSinkInstance < eventSinkCount)
 				{
@@ -739,7 +739,7 @@ namespace ADVADJUSTERLib
 			Monitor.Enter(this);
 			try
 			{
-				int eventSinkCount = m_aEventSinkHelpers.Count;
+				int eventSinkCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 				int eventSinkInstance = 0;
 				while (eventSinkInstance < eventSinkCount)
 				{
@@ -799,7 +799,7 @@ namespace ADVADJUSTERLib
 			Monitor.Enter(this);
 			try
 			{
-				int eventSinkCount = m_aEventSinkHelpers.Count;
+				int eventSinkCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 				int eventSinkInstance = 0;
 				while (eventSinkInstance < eventSinkCount)
 				{
@@ -859,7 +859,7 @@ namespace ADVADJUSTERLib
 			Monitor.Enter(this);
 			try
 			{
-				int eventSinkCount = m_aEventSinkHelpers.Count;
+				int eventSinkCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 				int eventSinkInstance = 0;
 				while (eventSinkInstance < eventSinkCount)
 				{
@@ -919,7 +919,7 @@ namespace ADVADJUSTERLib
 			Monitor.Enter(this);
 			try
 			{
-				int eventSinkCount = m_aEventSinkHelpers.Count;
+				int eventSinkCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 				int eventSinkInstance = 0;
 				while (eventSinkInstance < eventSinkCount)
 				{
