@@ -81,7 +81,7 @@ namespace ADVBUTTONLib
 			{
 				// Captured before any removal, so a value of 1 below means the list held exactly
 				// one helper of any event kind and is now empty.
-				int count = m_aEventSinkHelpers.Count;
+				int count = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 				bool bRemoved = false;
 				for (int index = 0; index < count; index++)
 				{
@@ -155,7 +155,7 @@ namespace ADVBUTTONLib
 			System.Threading.Monitor.Enter(this);
 			try 
 			{
-				int count = m_aEventSinkHelpers.Count;
+				int count = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 				bool bRemoved = false;
 				for (int index = 0; index < count; index++)
 				{
@@ -216,7 +216,7 @@ namespace ADVBUTTONLib
 			System.Threading.Monitor.Enter(this);
 			try 
 			{
-				int count = m_aEventSinkHelpers.Count;
+				int count = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 				bool bRemoved = false;
 				for (int index = 0; index < count; index++)
 				{
@@ -277,7 +277,7 @@ namespace ADVBUTTONLib
 			System.Threading.Monitor.Enter(this);
 			try 
 			{
-				int count = m_aEventSinkHelpers.Count;
+				int count = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 				bool bRemoved = false;
 				for (int index = 0; index < count; index++)
 				{
@@ -338,7 +338,7 @@ namespace ADVBUTTONLib
 			System.Threading.Monitor.Enter(this);
 			try 
 			{
-				int count = m_aEventSinkHelpers.Count;
+				int count = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 				bool bRemoved = false;
 				for (int index = 0; index < count; index++)
 				{
@@ -399,7 +399,7 @@ namespace ADVBUTTONLib
 			System.Threading.Monitor.Enter(this);
 			try 
 			{
-				int count = m_aEventSinkHelpers.Count;
+				int count = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 				bool bRemoved = false;
 				for (int index = 0; index < count; index++)
 				{
@@ -460,7 +460,7 @@ namespace ADVBUTTONLib
 			System.Threading.Monitor.Enter(this);
 			try 
 			{
-				int count = m_aEventSinkHelpers.Count;
+				int count = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 				bool bRemoved = false;
 				for (int index = 0; index < count; index++)
 				{
@@ -521,7 +521,7 @@ namespace ADVBUTTONLib
 			System.Threading.Monitor.Enter(this);
 			try 
 			{
-				int count = m_aEventSinkHelpers.Count;
+				int count = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 				bool bRemoved = false;
 				for (int index = 0; index < count; index++)
 				{
@@ -582,7 +582,7 @@ namespace ADVBUTTONLib
 			System.Threading.Monitor.Enter(this);
 			try 
 			{
-				int count = m_aEventSinkHelpers.Count;
+				int count = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 				bool bRemoved = false;
 				for (int index = 0; index < count; index++)
 				{
@@ -644,7 +644,7 @@ namespace ADVBUTTONLib
 			System.Threading.Monitor.Enter(this);
 			try 
 			{
-				int count = m_aEventSinkHelpers.Count;
+				int count = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 				bool bRemoved = false;
 				for (int index = 0; index < count; index++)
 				{
@@ -705,7 +705,7 @@ namespace ADVBUTTONLib
 			System.Threading.Monitor.Enter(this);
 			try 
 			{
-				int count = m_aEventSinkHelpers.Count;
+				int count = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 				bool bRemoved = false;
 				for (int index = 0; index < count; index++)
 				{
