@@ -447,7 +447,9 @@ namespace AIGraph
 			}
 			catch(Exception err)
 			{
+				timer1.Enabled = false;
 				MessageBox.Show(err.Message, "Error");
+				AdvButton1.Value = false;
 			}
 		}
 
