@@ -83,7 +83,7 @@ namespace PrineBex
 
             try
             {
-                int count = m_aEventSinkHelpers.Count;
+                int count = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 
                 for (int index = 0; index < count; index++)
                 {
@@ -158,7 +158,7 @@ namespace PrineBex
 
             try
             {
-                int count = m_aEventSinkHelpers.Count;
+                int count = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 
                 for (int index = 0; index < count; index++)
                 {
@@ -217,7 +217,7 @@ namespace PrineBex
 
             try
             {
-                int count = m_aEventSinkHelpers.Count;
+                int count = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 
                 for (int index = 0; index < count; index++)
                 {
@@ -276,7 +276,7 @@ namespace PrineBex
 
             try
             {
-                int count = m_aEventSinkHelpers.Count;
+                int count = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 
                 for (int index = 0; index < count; index++)
                 {
@@ -335,7 +335,7 @@ namespace PrineBex
 
             try
             {
-                int count = m_aEventSinkHelpers.Count;
+                int count = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 
                 for (int index = 0; index < count; index++)
                 {
@@ -395,7 +395,7 @@ namespace PrineBex
 
             try
             {
-                int count = m_aEventSinkHelpers.Count;
+                int count = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 
                 for (int index = 0; index < count; index++)
                 {
@@ -458,7 +458,7 @@ namespace PrineBex
 
             try
             {
-                int count = m_aEventSinkHelpers.Count;
+                int count = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 
                 for (int index = 0; index < count; index++)
                 {
