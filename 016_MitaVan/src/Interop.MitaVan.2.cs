@@ -74,14 +74,14 @@ namespace MitaVan {
         }
         
         /// <summary>
-        /// Precondition: at least one add must have run. Otherwise the sink list is null and
-        /// reading Count throws.
+        /// Before any add, or after the last remove, the sink list is null and nothing is
+        /// removed.
         /// </summary>
         public void remove_OnDeviceRemoved(_ISelnoviaAOEvents_OnDeviceRemovedEventHandler handler) {
             lock(this) {
                 // The count is taken before any removal. It tells whether this sink was the last
                 // one left.
-                int tmpCount = m_aEventSinkHelpers.Count;
+                int tmpCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < tmpCount); i = (i + 1)) {
                     _ISelnoviaAOEvents_SinkHelper tmpSinkHelper = ((_ISelnoviaAOEvents_SinkHelper)(m_aEventSinkHelpers[i]));
                     // Only the first matching sink is removed, so one remove undoes one add. A
@@ -127,12 +127,12 @@ namespace MitaVan {
         }
         
         /// <summary>
-        /// Same pattern and precondition as remove_OnDeviceRemoved, matching on the second-half
+        /// Same pattern as remove_OnDeviceRemoved, matching on the second-half
         /// delegate.
         /// </summary>
         public void remove_OnSecondHalfBulkDataTransferred(_ISelnoviaAOEvents_OnSecondHalfBulkDataTransferredEventHandler handler) {
             lock(this) {
-                int tmpCount = m_aEventSinkHelpers.Count;
+                int tmpCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < tmpCount); i = (i + 1)) {
                     _ISelnoviaAOEvents_SinkHelper tmpSinkHelper = ((_ISelnoviaAOEvents_SinkHelper)(m_aEventSinkHelpers[i]));
                     if (((tmpSinkHelper.m_OnSecondHalfBulkDataTransferredDelegate != null) 
@@ -169,12 +169,12 @@ namespace MitaVan {
         }
         
         /// <summary>
-        /// Same pattern and precondition as remove_OnDeviceRemoved, matching on the first-half
+        /// Same pattern as remove_OnDeviceRemoved, matching on the first-half
         /// delegate.
         /// </summary>
         public void remove_OnFirstHalfBulkDataTransferred(_ISelnoviaAOEvents_OnFirstHalfBulkDataTransferredEventHandler handler) {
             lock(this) {
-                int tmpCount = m_aEventSinkHelpers.Count;
+                int tmpCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < tmpCount); i = (i + 1)) {
                     _ISelnoviaAOEvents_SinkHelper tmpSinkHelper = ((_ISelnoviaAOEvents_SinkHelper)(m_aEventSinkHelpers[i]));
                     if (((tmpSinkHelper.m_OnFirstHalfBulkDataTransferredDelegate != null) 
@@ -211,12 +211,12 @@ namespace MitaVan {
         }
         
         /// <summary>
-        /// Same pattern and precondition as remove_OnDeviceRemoved, matching on the terminate
+        /// Same pattern as remove_OnDeviceRemoved, matching on the terminate
         /// delegate.
         /// </summary>
         public void remove_OnTerminate(_ISelnoviaAOEvents_OnTerminateEventHandler handler) {
             lock(this) {
-                int tmpCount = m_aEventSinkHelpers.Count;
+                int tmpCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < tmpCount); i = (i + 1)) {
                     _ISelnoviaAOEvents_SinkHelper tmpSinkHelper = ((_ISelnoviaAOEvents_SinkHelper)(m_aEventSinkHelpers[i]));
                     if (((tmpSinkHelper.m_OnTerminateDelegate != null) 
@@ -253,12 +253,12 @@ namespace MitaVan {
         }
         
         /// <summary>
-        /// Same pattern and precondition as remove_OnDeviceRemoved, matching on the underrun
+        /// Same pattern as remove_OnDeviceRemoved, matching on the underrun
         /// delegate.
         /// </summary>
         public void remove_OnUnderRun(_IAdvAOEvents_OnUnderRunEventHandler handler) {
             lock(this) {
-                int tmpCount = m_aEventSinkHelpers.Count;
+                int tmpCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < tmpCount); i = (i + 1)) {
                     _ISelnoviaAOEvents_SinkHelper tmpSinkHelper = ((_ISelnoviaAOEvents_SinkHelper)(m_aEventSinkHelpers[i]));
                     if (((tmpSinkHelper.m_OnUnderRunDelegate != null) 
@@ -295,12 +295,12 @@ namespace MitaVan {
         }
         
         /// <summary>
-        /// Same pattern and precondition as remove_OnDeviceRemoved, matching on the timeout
+        /// Same pattern as remove_OnDeviceRemoved, matching on the timeout
         /// delegate.
         /// </summary>
         public void remove_OnTimeOut(_IAdvAOEvents_OnTimeOutEventHandler handler) {
             lock(this) {
-                int tmpCount = m_aEventSinkHelpers.Count;
+                int tmpCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < tmpCount); i = (i + 1)) {
                     _ISelnoviaAOEvents_SinkHelper tmpSinkHelper = ((_ISelnoviaAOEvents_SinkHelper)(m_aEventSinkHelpers[i]));
                     if (((tmpSinkHelper.m_OnTimeOutDelegate != null) 
