@@ -45,7 +45,7 @@ namespace ValnoTix
         {	
             lock(this)
             {
-                int count = m_aEventSinkHelpers.Count;
+                int count = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
                 int i;
                 for(i=0; i<count; i++)
                 {
