@@ -88,9 +88,8 @@ namespace AdvGraphLib
         }
 
         /// <summary>
-        /// Precondition: call this only after a matching add. The helper list is null before the
-        /// first add and after the last remove. A delegate that matches no helper leaves everything
-        /// unchanged.
+        /// The helper list is null before the first add and after the last remove. Removing then, or
+        /// a delegate that matches no helper, leaves everything unchanged.
         /// </summary>
         public void remove_MouseUp(_IAdvIntensityGraphEvents_MouseUpEventHandler h)
         {
@@ -99,7 +98,7 @@ namespace AdvGraphLib
                 // The count is taken before RemoveAt. The test below relies on it being the count
                 // before removal. The loop stops at the first match, so the shifted indexes after
                 // RemoveAt are never read.
-                int HelperCount = m_aEventSinkHelpers.Count;
+                int HelperCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 
                 for (int i = 0; HelperCount > i; i++)
                 {
@@ -156,7 +155,7 @@ namespace AdvGraphLib
         {
             lock (this)
             {
-                int HelperCount = m_aEventSinkHelpers.Count;
+                int HelperCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 
                 for (int i = 0; HelperCount > i; i++)
                 {
@@ -204,7 +203,7 @@ namespace AdvGraphLib
         {
             lock (this)
             {
-                int HelperCount = m_aEventSinkHelpers.Count;
+                int HelperCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 
                 for (int i = 0; HelperCount > i; i++)
                 {
@@ -252,7 +251,7 @@ namespace AdvGraphLib
         {
             lock (this)
             {
-                int HelperCount = m_aEventSinkHelpers.Count;
+                int HelperCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 
                 for (int i = 0; HelperCount > i; i++)
                 {
@@ -300,7 +299,7 @@ namespace AdvGraphLib
         {
             lock (this)
             {
-                int HelperCount = m_aEventSinkHelpers.Count;
+                int HelperCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 
                 for (int i = 0; HelperCount > i; i++)
                 {
@@ -348,7 +347,7 @@ namespace AdvGraphLib
         {
             lock (this)
             {
-                int HelperCount = m_aEventSinkHelpers.Count;
+                int HelperCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 
                 for (int i = 0; HelperCount > i; i++)
                 {
@@ -396,7 +395,7 @@ namespace AdvGraphLib
         {
             lock (this)
             {
-                int HelperCount = m_aEventSinkHelpers.Count;
+                int HelperCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 
                 for (int i = 0; HelperCount > i; i++)
                 {
@@ -444,7 +443,7 @@ namespace AdvGraphLib
         {
             lock (this)
             {
-                int HelperCount = m_aEventSinkHelpers.Count;
+                int HelperCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 
                 for (int i = 0; HelperCount > i; i++)
                 {
@@ -492,7 +491,7 @@ namespace AdvGraphLib
         {
             lock (this)
             {
-                int HelperCount = m_aEventSinkHelpers.Count;
+                int HelperCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 
                 for (int i = 0; HelperCount > i; i++)
                 {
@@ -540,7 +539,7 @@ namespace AdvGraphLib
         {
             lock (this)
             {
-                int HelperCount = m_aEventSinkHelpers.Count;
+                int HelperCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 
                 for (int i = 0; HelperCount > i; i++)
                 {
@@ -588,7 +587,7 @@ namespace AdvGraphLib
         {
             lock (this)
             {
-                int HelperCount = m_aEventSinkHelpers.Count;
+                int HelperCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 
                 for (int i = 0; HelperCount > i; i++)
                 {
@@ -636,7 +635,7 @@ namespace AdvGraphLib
         {
             lock (this)
             {
-                int HelperCount = m_aEventSinkHelpers.Count;
+                int HelperCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 
                 for (int i = 0; HelperCount > i; i++)
                 {
@@ -684,7 +683,7 @@ namespace AdvGraphLib
         {
             lock (this)
             {
-                int HelperCount = m_aEventSinkHelpers.Count;
+                int HelperCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 
                 for (int i = 0; HelperCount > i; i++)
                 {
@@ -732,7 +731,7 @@ namespace AdvGraphLib
         {
             lock (this)
             {
-                int HelperCount = m_aEventSinkHelpers.Count;
+                int HelperCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 
                 for (int i = 0; HelperCount > i; i++)
                 {
@@ -780,7 +779,7 @@ namespace AdvGraphLib
         {
             lock (this)
             {
-                int HelperCount = m_aEventSinkHelpers.Count;
+                int HelperCount = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
 
                 for (int i = 0; HelperCount > i; i++)
                 {
