@@ -102,6 +102,8 @@ Public Class AOSliderTests
         Using form = Start()
             Click(form, "btnSelectDevice")
             Find(Of ComboBox)(form, "cmbCurrentChannel").SelectedIndex = 1
+            ' A move of channel 0's slider in between leaves the buttons on the chosen channel.
+            PressSlider(form, "AdvSlider1", 0.3)
             Dim voltageRange = Range(form, 1)
             Find(Of RadioButton)(form, "rbCurrentType").Checked = True
             Find(Of RadioButton)(form, "rbExternal").Checked = True

@@ -22,24 +22,30 @@ Namespace AOSlider
 		
 		Private Sub AdvSlider1_PointerValueChanged(ByVal eventSender As System.Object, ByVal eventArgs As AxADVADJUSTERLib._IAdvSliderEvents_PointerValueChangedEvent) Handles AdvSlider1.PointerValueChanged
 			Dim AdValue1 As Double
+			Dim chan As Integer
 			
 			AdvLED1.Value = AdvSlider1.Value
 			AdValue1 = AdvSlider1.Value
-			' ChannelNow is shared with the other slider and the channel list, so it is set again
-			' before every write.
+			' ChannelNow is shared with the other slider and the channel list, so it is set before
+			' every write and given back afterwards, for the type and reference buttons.
+			chan = AdvAO1.ChannelNow
 			AdvAO1.ChannelNow = 0 ' set current AnalogOut channel
 			AdvAO1.DataAnalog = AdValue1
+			AdvAO1.ChannelNow = chan
 		End Sub
 		
 		Private Sub AdvSlider2_PointerValueChanged(ByVal eventSender As System.Object, ByVal eventArgs As AxADVADJUSTERLib._IAdvSliderEvents_PointerValueChangedEvent) Handles AdvSlider2.PointerValueChanged
 			Dim AdValue2 As Double
+			Dim chan As Integer
 			
 			AdvLED2.Value = AdvSlider2.Value
 			AdValue2 = AdvSlider2.Value
 			' With a single channel, slider 2 is disabled and nothing is written to channel 1.
 			If chanCount = 2 Then
+				chan = AdvAO1.ChannelNow
 				AdvAO1.ChannelNow = 1 ' set current AnalogOut channel
 				AdvAO1.DataAnalog = AdValue2
+				AdvAO1.ChannelNow = chan
 			End If
 		End Sub
 		
@@ -234,6 +240,7 @@ Namespace AOSlider
 				retcode = AdvAO1.GetValueRange(1, LowRange, HighRange)
 				AdvSlider2.Minimum = CDbl(LowRange)
 				AdvSlider2.Maximum = CDbl(HighRange)
+				AdvSlider2.Enabled = True
 			Else
 				AdvSlider2.Enabled = False
 			End If
