@@ -128,7 +128,9 @@ Friend Class FrmMain
 		Exit Sub
 
 		ERR_Timer1_Timer:
+		Timer1.Enabled = False
 		MsgBox(AdvAI1.LastErrorMessage)
+		AdvButton1.Value = False
 	End Sub
 
 	Private Sub txtChanCount_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtChanCount.Leave
