@@ -19,39 +19,39 @@ Partial Public Class Form1
 	End Sub
 
 	Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
-		Dim Meals, Radius As Object
+		Dim Index, Radius As Object
 		Dim Angle As Double
 		Dim XCoords(255), YCoords(255), ZCoords(255) As Double
 		Dim QtrCycles As Short = 4 '// Change this to modify the number of "QuarterCycles"
 
-        For Meals = 0 To 255
-            Radius = Meals
+        For Index = 0 To 255
+            Radius = Index
             ' Index 255 gives an angle of 8 * PI, four full turns, while the radius grows from 0
             ' to 255.
-            Angle = (Meals * PI * 2 * QtrCycles) / 255
-            XCoords(Meals) = Radius * Math.Cos(Angle)
-            YCoords(Meals) = Radius * Math.Sin(Angle)
+            Angle = (Index * PI * 2 * QtrCycles) / 255
+            XCoords(Index) = Radius * Math.Cos(Angle)
+            YCoords(Index) = Radius * Math.Sin(Angle)
             ' Z runs from 0 to 255 / 128, about 1.99.
-            ZCoords(Meals) = Meals / 128
-        Next Meals
+            ZCoords(Index) = Index / 128
+        Next Index
         AdvIntensity1.MapXvsYvsZ(XCoords, YCoords, ZCoords)
     End Sub
 
 	Private Sub Command2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command2.Click
-		Dim Meals, Radius As Object
+		Dim Index, Radius As Object
 		Dim Angle As Double
 		Dim Coords(255, 2) As Double
 		Dim QtrCycles As Short = 4
 
 		Randomize() '// Initialize the random-number generator.
-        For Meals = 0 To 255
-            Radius = Meals
+        For Index = 0 To 255
+            Radius = Index
             ' The negative sign turns this spiral the opposite way to Command1.
-            Angle = (Meals * PI * -2 * QtrCycles) / 255
-            Coords(Meals, 0) = Radius * Math.Cos(Angle)
-            Coords(Meals, 1) = Radius * Math.Sin(Angle)
-            Coords(Meals, 2) = Meals / 128
-        Next Meals
+            Angle = (Index * PI * -2 * QtrCycles) / 255
+            Coords(Index, 0) = Radius * Math.Cos(Angle)
+            Coords(Index, 1) = Radius * Math.Sin(Angle)
+            Coords(Index, 2) = Index / 128
+        Next Index
         AdvIntensity1.MapXYZ(Coords)
     End Sub
 
