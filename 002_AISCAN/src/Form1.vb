@@ -68,7 +68,7 @@ Namespace AI_SCAN
 			lstViewScanValue.Items.Clear()
 			Try
 				' Non-numeric text throws here and lands in the handler below, which shows the
-				' control's last error.
+				' conversion message.
 				axAICtrl.ChannelScanStart = Convert.ToInt32(txtScanStart.Text)
 				axAICtrl.ChannelScanCount = Convert.ToInt32(txtScanNumber.Text)
 				' True returns voltages and False raw values, both indexed by scan position i.
@@ -102,6 +102,8 @@ Namespace AI_SCAN
 				Next i
 				' Puts back the channel saved before the loop.
 				axAICtrl.ChannelNow = intChannelIndex
+			Catch ex As Exception When TypeOf ex Is FormatException OrElse TypeOf ex Is OverflowException
+				MessageBox.Show(ex.Message)
 			Catch ex As Exception
 				txtErrorCode.Text = Convert.ToString(axAICtrl.LastErrorCode)
 				txtErrorMessage.Text = axAICtrl.LastErrorMessage
