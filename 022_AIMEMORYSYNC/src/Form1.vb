@@ -97,7 +97,7 @@ Public Class Form1
             txtCount.Text = dataCount.ToString()
             ' Shows only the first scan, one value per channel; with four scanned channels, items
             ' 0 to 3.
-            For i = 0 To axAICtrl.ChannelScanCount - 1
+            For i = 0 To Math.Min(axAICtrl.ChannelScanCount, dataCount) - 1
                 frmDisp.lstRawData.Items.Add(Hex(data(i)))
                 frmDisp.lstVoltage.Items.Add(Format(voltage(i), "0.000000"))
             Next i
