@@ -149,6 +149,7 @@ ErrorHandler:
 		Exit Function
 
 ErrorHandler:
+		Timer1.Enabled = False
 		MsgBox(Err.Description)
 	End Function
 	Function EnableCommandControls(ByRef value As Boolean) As Object
