@@ -267,6 +267,7 @@ ErrHandler:
             If bResult = False Then
                 txtErrCde.Text = AxAdvDIO1.LastErrorCode
                 txtErrMsg.Text = AxAdvDIO1.LastErrorMessage
+                GoTo ErrHandler
             End If
             'To set DI interrupt trigger mode
             bResult = AxAdvDIO1.SetDiInterrupt(channel, TriggerMode)
@@ -281,8 +282,13 @@ ErrHandler:
 
         Exit Sub
 ErrHandler:
-        txtErrCde.Text = AxAdvDIO1.LastErrorCode
-        txtErrMsg.Text = AxAdvDIO1.LastErrorMessage
+        If Err.Number = 13 Then
+            txtErrCde.Text = Err.Number
+            txtErrMsg.Text = Err.Description
+        Else
+            txtErrCde.Text = AxAdvDIO1.LastErrorCode
+            txtErrMsg.Text = AxAdvDIO1.LastErrorMessage
+        End If
         ' The controls are cleared after an error, so they no longer show a setting that may not
         ' have been applied.
         TriggerOpt1.Checked = False

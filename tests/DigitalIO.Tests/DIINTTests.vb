@@ -79,6 +79,8 @@ Public Class DIINTTests
             Assert.Equal({1, 2, 0, 2}, Setting(form, channel))
             SetChannel(form, channel, "TriggerOpt3", "1", "1", enable:=False)
             Assert.Equal({0, 2, 0, 2}, Setting(form, channel))
+            SetChannel(form, channel, "TriggerOpt1", "1", "2")
+            Assert.Equal({0, 2, 0, 2}, Setting(form, channel))
         End Using
     End Sub
 
