@@ -32,8 +32,8 @@ Public Class Form1
 
         Try
             ' All text fields are parsed before the save dialog, so bad input fails before a file
-            ' is chosen. Parse errors also land in the Catch, which shows LastErrorMessage rather
-            ' than ex.Message.
+            ' is chosen. Parse errors also land in the Catch, which shows ex.Message for them and
+            ' LastErrorMessage otherwise.
             bufferSize = Convert.ToInt32(dataCount.Text)
 
             'Set Advanced properties
@@ -69,7 +69,11 @@ Public Class Form1
 
         Catch ex As Exception
             ' Stop any capture that may have begun, so a failed start leaves nothing running.
-            MessageBox.Show(axAIControl1.LastErrorMessage)
+            If TypeOf ex Is FormatException Then
+                MessageBox.Show(ex.Message)
+            Else
+                MessageBox.Show(axAIControl1.LastErrorMessage)
+            End If
             axAIControl1.StopAcquireBulkData(0)
         End Try
     End Sub
@@ -88,7 +92,7 @@ Public Class Form1
         fldlg.DefaultExt = "dat"
         If fldlg.ShowDialog = DialogResult.OK Then
             Dim datFileName As String = fldlg.FileName
-            txtFileName = datFileName.Replace(".dat", ".txt")
+            txtFileName = System.IO.Path.ChangeExtension(datFileName, ".txt")
             'Converts from raw data(digital) to engineer data(analog)
             Try
                 ' Each value is written as "%9.7f" followed by a tab, and records are separated by
@@ -115,6 +119,7 @@ Public Class Form1
         End If
 
         ' A new dialog each time, so settings shown come from the control's current state.
+        formRange.Dispose()
         formRange = New dlgGainRange
         formRange.ShowInTaskbar = False
         formRange.frmGainRange_Init(axAIControl1)
@@ -176,9 +181,9 @@ Public Class Form1
 
     Private Sub axAIControl1_OnTerminate(ByVal sender As System.Object, ByVal e As AxPrineBex._ISelnoviaAIEvents_OnTerminateEvent) Handles axAIControl1.OnTerminate
         ' Runs when a capture ends. rawFileName holds the file picked in the last Start, and the
-        ' text file goes beside it with ".dat" replaced by ".txt", e.g. AIRawData.dat becomes
+        ' text file goes beside it with its extension changed to ".txt", e.g. AIRawData.dat becomes
         ' AIRawData.txt.
-        Dim txtFileName As String = rawFileName.Replace(".dat", ".txt")
+        Dim txtFileName As String = System.IO.Path.ChangeExtension(rawFileName, ".txt")
         axAIControl1.ConvertDigitalFileToAnalog(rawFileName, txtFileName, "%9.7f" & vbTab, vbLf)
         formDisplay = New FormDisplay
         formDisplay.Show()

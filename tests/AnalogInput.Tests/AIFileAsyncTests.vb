@@ -57,6 +57,18 @@ Public Class AIFileAsyncTests
     End Sub
 
     <Fact>
+    Public Sub RawFileWithAnUpperCaseExtensionIsKeptAndConvertedBesideIt()
+        Using files As New FileChecks(), form = Start()
+            Type(form, "dataCount", "40")
+            Using New Dialogs(Dialogs.ChooseFile(files.PathOf("RUN.DAT")))
+                Click(form, "btnStart")
+            End Using
+            Display()
+            Assert.Equal(20, FileChecks.CheckConverted(files.PathOf("RUN.txt"), Board(form)))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub StopEndsTheAcquisitionEarlyAndConvertsWhatWasTaken()
         Using files As New FileChecks(), form = Start()
             Dim ai = Board(form)
@@ -103,7 +115,7 @@ Public Class AIFileAsyncTests
                                               dialog.Close()
                                           End Sub)
                 Click(form, "btnStart")
-                Assert.Equal({ai.LastErrorMessage}, answered.Messages)
+                Assert.Equal({Assert.Throws(Of FormatException)(Function() Convert.ToInt32("lots")).Message}, answered.Messages)
             End Using
             Assert.Equal(0, fileDialogs)
             WaitFor(Function() False, 200)
