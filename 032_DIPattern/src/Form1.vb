@@ -115,8 +115,8 @@ L0:
         Exit Sub
 L0:
         ' If enabling events fails, Start is made available again.
-        txtDevNum.Text = AxAdvDIO1.DeviceNumber
-        txtDevName.Text = AxAdvDIO1.DeviceName
+        txtErrCde.Text = AxAdvDIO1.LastErrorCode
+        txtErrMsg.Text = AxAdvDIO1.LastErrorMessage
         btnStart.Enabled = True
         btnStop.Enabled = False
     End Sub
