@@ -152,6 +152,8 @@ ErrHandler:
         ' The timer is stopped first so later ticks do not raise the same error again while the
         ' message box is open.
         Timer1.Enabled = False
+        GroupBox1.Enabled = True
+        btnScan.Text = "Scan"
         MsgBox(Err.Description)
     End Sub
 

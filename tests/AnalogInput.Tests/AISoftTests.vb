@@ -149,6 +149,18 @@ Public Class AISoftTests
     End Sub
 
     <Fact>
+    Public Sub FailedReadEndsTheScan()
+        Using form As New Form1(), answered As New Dialogs()
+            form.Show()
+            Application.DoEvents()
+            Click(form, "btnScan")
+            Assert.True(WaitFor(Function() answered.Messages.Count > 0))
+            Assert.Equal("Scan", Read(form, "btnScan"))
+            Assert.True(Find(Of GroupBox)(form, "GroupBox1").Enabled)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ExitClosesTheForm()
         Dim form = Start()
         Click(form, "btnExit")
