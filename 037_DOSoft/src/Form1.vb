@@ -63,6 +63,10 @@ inputError:
                 chanNum = cmbDoChannels.SelectedIndex
                 outData = (CType(txtOutChanValue.Text, Long))
                 bResult = AxAdvDIO1.WriteDoChannel(outData, chanNum)
+                If bResult = False Then
+                    txtErrCde.Text = AxAdvDIO1.LastErrorCode
+                    txtErrMsg.Text = AxAdvDIO1.LastErrorMessage
+                End If
             Else
                 txtErrMsg.Text = "Parameter is Error"
             End If
@@ -154,6 +158,10 @@ errhandle:
                 Dim tmp As Object
                 tmp = DoData
                 bResult = AxAdvDIO1.WriteDoPorts(tmp, PortStart, PortCount)
+                If bResult = False Then
+                    txtErrCde.Text = AxAdvDIO1.LastErrorCode
+                    txtErrMsg.Text = AxAdvDIO1.LastErrorMessage
+                End If
 
             Else
                 txtErrMsg.Text = "Parameters is Error!"
@@ -164,6 +172,7 @@ errhandle:
 errhandle:
         txtErrCde.Text = AxAdvDIO1.LastErrorCode
         txtErrMsg.Text = AxAdvDIO1.LastErrorMessage
+        MsgBox(Err.Description)
     End Sub
 
     ''' <summary>

@@ -126,6 +126,26 @@ Public Class DOSoftTests
     End Sub
 
     <Fact>
+    Public Sub RefusedWritesShowTheBoardsError()
+        Using form = Start()
+            Dim dio = Board(form)
+            Find(Of ComboBox)(form, "cmbDoChannels").SelectedIndex = -1
+            Type(form, "txtOutChanValue", "1")
+            Click(form, "btnWriteDoChan")
+            Assert.NotEqual(0, dio.LastErrorCode)
+            Assert.Equal(CStr(dio.LastErrorCode), Read(form, "txtErrCde"))
+            Assert.Equal(dio.LastErrorMessage, Read(form, "txtErrMsg"))
+            Type(form, "txtErrMsg", "")
+            Type(form, "txtStartPort", "5")
+            Type(form, "txtPortCount", "1")
+            Type(form, "txtDoPortsOutput", "11")
+            Click(form, "btnWriteDoPorts")
+            Assert.Equal(dio.LastErrorMessage, Read(form, "txtErrMsg"))
+            Assert.Equal(New Byte() {0, 0}, DoPorts(form))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ExitClosesTheForm()
         Dim form = Start()
         Click(form, "btnExit")
