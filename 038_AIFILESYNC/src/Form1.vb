@@ -60,6 +60,7 @@ Public Class Form1
         End If
 
         ' A fresh dialog each time, so it starts from the control's current settings.
+        formRange.Dispose()
         formRange = New dlgGainRange
         formRange.ShowInTaskbar = False
         formRange.frmGainRange_Init(axAIControl1)
@@ -105,8 +106,8 @@ Public Class Form1
                 ' typed value.
                 Me.sampleRate.Text = axAIControl1.DataSampleRate.ToString
                 'Convert file
-                strViewFileName = strFileName.Replace(".dat", ".txt")
-                ' Every ".dat" in the path becomes ".txt", so AIRawData.dat gives AIRawData.txt.
+                strViewFileName = Path.ChangeExtension(strFileName, ".txt")
+                ' The file's extension becomes ".txt", so AIRawData.dat gives AIRawData.txt.
                 ' The format gives each value seven decimals and a tab, and a line feed is passed
                 ' as the other separator.
                 axAIControl1.ConvertDigitalFileToAnalog(strFileName, strViewFileName, "%9.7f" & ControlChars.Tab, ControlChars.Lf)
@@ -116,6 +117,7 @@ Public Class Form1
                 formDisplay.ShowInTaskbar = False
                 formDisplay.LoadFile(strViewFileName, RichTextBoxStreamType.PlainText)
                 formDisplay.ShowDialog()
+                formDisplay.Dispose()
                 ' ErrVal now holds the value AcquireBulkDataToFile returned, and the next Start
                 ' will use it as the data count.
                 dataCount.Text = ErrVal.ToString
@@ -143,7 +145,7 @@ Public Class Form1
         If OpenDialog.ShowDialog() = DialogResult.OK Then
             strFileName = OpenDialog.FileName
             'Convert file
-            strViewFileName = strFileName.Replace(".dat", ".txt")
+            strViewFileName = Path.ChangeExtension(strFileName, ".txt")
             Try
                 axAIControl1.ConvertDigitalFileToAnalog(strFileName, strViewFileName, "%9.7f" & ControlChars.Tab, ControlChars.Lf)
 
@@ -152,6 +154,7 @@ Public Class Form1
                 formDisplay.ShowInTaskbar = False
                 formDisplay.LoadFile(strViewFileName, RichTextBoxStreamType.PlainText)
                 formDisplay.ShowDialog()
+                formDisplay.Dispose()
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
             End Try

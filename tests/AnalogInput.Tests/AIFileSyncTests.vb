@@ -83,6 +83,23 @@ Public Class AIFileSyncTests
     End Sub
 
     <Fact>
+    Public Sub ConvertFileWithAnUpperCaseExtensionKeepsTheRawFile()
+        Using files As New FileChecks(), form = Start()
+            Dim ai = Board(form)
+            ai.ChannelScanStart = 0
+            ai.ChannelScanCount = 2
+            Dim raw = files.PathOf("OLD.DAT")
+            ai.AcquireBulkDataToFile(10, raw, 0, True)
+            Dim rawBytes = IO.File.ReadAllBytes(raw)
+            Using New Dialogs(Answer(raw, New List(Of String)))
+                Click(form, "BtnConvertFile")
+            End Using
+            Assert.Equal(rawBytes, IO.File.ReadAllBytes(raw))
+            Assert.Equal(5, FileChecks.CheckConverted(files.PathOf("OLD.txt"), ai))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ExitClosesTheForm()
         Dim form = Start()
         Click(form, "BtnExit")
