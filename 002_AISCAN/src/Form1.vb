@@ -39,6 +39,7 @@ Namespace AI_SCAN
 			' The dialog gets the control and both error boxes so it can report into this form.
 			frmGainRange.frmGainRange_Init(axAICtrl, txtErrorCode, txtErrorMessage)
 			frmGainRange.ShowDialog()
+			frmGainRange.Dispose()
 		End Sub
 
 		'////////////////////////////////////////////////////////////////////////////

@@ -67,6 +67,7 @@ Friend Class FrmMain
 
 		frmNew.frmGainRange_Init(AdvAI1)
 		frmNew.ShowDialog()
+		frmNew.Dispose()
 	End Sub
 
 	Private Sub btnSelectDevice_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnSelectDevice.Click
