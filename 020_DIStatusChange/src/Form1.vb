@@ -216,8 +216,8 @@ ErrHandler:
         AxAdvDIO1.EventEnabled = True
         Exit Sub
 ErrHandler:
-        Me.txtDevNum.Text = AxAdvDIO1.deviceNumber
-        Me.txtDevName.Text = AxAdvDIO1.DeviceName
+        Me.txtErrCde.Text = AxAdvDIO1.LastErrorCode
+        Me.txtErrMsg.Text = AxAdvDIO1.LastErrorMessage
         btnStart.Enabled = True
         btnStop.Enabled = False
     End Sub
