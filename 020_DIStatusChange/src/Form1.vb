@@ -133,6 +133,7 @@ ErrHandler:
             If bResult = False Then
                 txtErrCde.Text = AxAdvDIO1.LastErrorCode
                 txtErrMsg.Text = AxAdvDIO1.LastErrorMessage
+                GoTo ErrHandler
             End If
 
             bResult = AxAdvDIO1.SetDiStatusChange(DiPort, Mask)
@@ -146,8 +147,13 @@ ErrHandler:
         AxAdvDIO1.EnableDiStatusChange(DiPort, Enable)
         Exit Sub
 ErrHandler:
-        Me.txtErrCde.Text = AxAdvDIO1.LastErrorCode
-        Me.txtErrMsg.Text = AxAdvDIO1.LastErrorMessage
+        If Err.Number = 13 Then
+            Me.txtErrCde.Text = Err.Number
+            Me.txtErrMsg.Text = Err.Description
+        Else
+            Me.txtErrCde.Text = AxAdvDIO1.LastErrorCode
+            Me.txtErrMsg.Text = AxAdvDIO1.LastErrorMessage
+        End If
 
     End Sub
 

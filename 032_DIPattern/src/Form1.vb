@@ -146,12 +146,13 @@ L0:
         End If
 
         If (Enable = True) Then
-            ' The scan range is assigned before the pattern; a failure is shown, but the next call
-            ' is still made.
+            ' The scan range is assigned before the pattern; a failure is shown, and the pattern
+            ' is then neither set nor enabled.
             bResult = AxAdvDIO1.AssignDiPatternMatchDiScanRange(i, PortStart, PortCount)
             If (Not bResult) Then
                 txtErrCde.Text = AxAdvDIO1.LastErrorCode
                 txtErrMsg.Text = AxAdvDIO1.LastErrorMessage
+                GoTo L0
             End If
 
 
@@ -166,8 +167,13 @@ L0:
         AxAdvDIO1.EnableDiPatternMatch(i, Enable)
         Exit Sub
 L0:
-        txtErrCde.Text = AxAdvDIO1.LastErrorCode
-        txtErrMsg.Text = AxAdvDIO1.LastErrorMessage
+        If Err.Number = 13 Then
+            txtErrCde.Text = Err.Number
+            txtErrMsg.Text = Err.Description
+        Else
+            txtErrCde.Text = AxAdvDIO1.LastErrorCode
+            txtErrMsg.Text = AxAdvDIO1.LastErrorMessage
+        End If
     End Sub
 
     Private Function ToByte(ByVal StrTemp As String) As Byte

@@ -128,6 +128,7 @@ Public Class DIPatternTests
             SetPort(form, "FF", "0", "1", "2")
             Assert.Equal(before(3), Setting(form)(3))
             Assert.Equal(before(4), Setting(form)(4))
+            Assert.Equal(before(2), Setting(form)(2))
             Assert.False(Board(form).AssignDiPatternMatchDiScanRange(0, 1, 2))
             Assert.NotEqual(0, Board(form).LastErrorCode)
             Assert.Equal(CStr(Board(form).LastErrorCode), Read(form, "txtErrCde"))

@@ -124,6 +124,7 @@ Public Class DIStatusChangeTests
             SetPort(form, 0, "FF", "1", "2")
             Assert.Equal(before(2), Setting(form, 0)(2))
             Assert.Equal(before(3), Setting(form, 0)(3))
+            Assert.Equal(before(1), Setting(form, 0)(1))
             Assert.False(Board(form).AssignDiStatusChangeDiScanRange(0, 1, 2))
             Assert.NotEqual(0, Board(form).LastErrorCode)
             Assert.Equal(CStr(Board(form).LastErrorCode), Read(form, "txtErrCde"))
