@@ -23,11 +23,11 @@ namespace AdvDIOLib {
             UCOMIConnectionPoint pConnPoint = null;
             // Identifies the event interface whose connection point is requested. Guid(byte[])
             // requires exactly 16 bytes and throws otherwise.
-            Guid ChouseholdEvents_GUID = new Guid(new byte[] { 
+            Guid IID_Event = new Guid(new byte[] { 
                 0x69, 0x2d, 7, 0x83, 0xaf, 0x75, 0xbf, 0x42, 0xb0, 0x7d, 0xf2, 0xa5, 0x68, 0xd1, 0x81, 9
              });
             // Query for the connection point
-            m_ConnectionPointContainer.FindConnectionPoint(ref ChouseholdEvents_GUID, out pConnPoint);
+            m_ConnectionPointContainer.FindConnectionPoint(ref IID_Event, out pConnPoint);
             m_ConnectionPoint = (UCOMIConnectionPoint)pConnPoint;
             // Create the event sink collection
             m_aEventSinkHelpers = new ArrayList();
