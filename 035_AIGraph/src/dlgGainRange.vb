@@ -69,7 +69,7 @@ ShowError:
 
 	End Sub
 
-	Private Sub lstViewGain_SelectedIndexChanged(ByVal evebtSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lstViewGain.SelectedIndexChanged
+	Private Sub lstViewGain_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lstViewGain.SelectedIndexChanged
 		Dim hiV As Double
 		Dim loV As Double
 		Dim setting As Integer
