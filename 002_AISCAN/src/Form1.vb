@@ -98,7 +98,7 @@ Namespace AI_SCAN
 						intChannel = intChannel + 1
 					End If
 					' Raw value 2047 shows as "7FF H".
-					listViewItem.SubItems.Add(Convert.ToString(Hex(Binary(i)) + " H"))
+					listViewItem.SubItems.Add(Hex(Binary(i)) + " H")
 					listViewItem.SubItems.Add(Convert.ToString(Voltage(i)) + "V")
 				Next i
 				' Puts back the channel saved before the loop.

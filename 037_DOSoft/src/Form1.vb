@@ -86,7 +86,7 @@ errhandle:
         Dim chanStatus As Long
         chanNum = cmbDoChannels.SelectedIndex
         chanStatus = AxAdvDIO1.ReadDoChannel(chanNum)
-        txtReadbackDoChan.Text = CType(chanStatus, Long)
+        txtReadbackDoChan.Text = chanStatus
         Exit Sub
 
 errhandle:

@@ -233,13 +233,13 @@ Namespace AOSlider
 			
 			' LowRange and HighRange still hold channel 0's range here. They are overwritten by
 			' channel 1's range next, so slider 1 must be set first.
-			AdvSlider1.Minimum = CDbl(LowRange)
-			AdvSlider1.Maximum = CDbl(HighRange)
+			AdvSlider1.Minimum = LowRange
+			AdvSlider1.Maximum = HighRange
 			
 			If chanCount = 2 Then
 				retcode = AdvAO1.GetValueRange(1, LowRange, HighRange)
-				AdvSlider2.Minimum = CDbl(LowRange)
-				AdvSlider2.Maximum = CDbl(HighRange)
+				AdvSlider2.Minimum = LowRange
+				AdvSlider2.Maximum = HighRange
 				AdvSlider2.Enabled = True
 			Else
 				AdvSlider2.Enabled = False
@@ -312,11 +312,11 @@ Namespace AOSlider
 			
 			' Channel numbers only run 0 to chanCount - 1, so any channel but 0 is channel 1.
 			If chan = 0 Then
-				AdvSlider1.Minimum = CDbl(Low)
-				AdvSlider1.Maximum = CDbl(High)
+				AdvSlider1.Minimum = Low
+				AdvSlider1.Maximum = High
 			Else
-				AdvSlider2.Minimum = CDbl(Low)
-				AdvSlider2.Maximum = CDbl(High)
+				AdvSlider2.Minimum = Low
+				AdvSlider2.Maximum = High
 			End If
 			Exit Sub
 			
