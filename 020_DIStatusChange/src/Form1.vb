@@ -131,8 +131,6 @@ ErrHandler:
             bResult = AxAdvDIO1.AssignDiStatusChangeDiScanRange(DiPort, PortStart, _
                                                         PortCount)
             If bResult = False Then
-                txtErrCde.Text = AxAdvDIO1.LastErrorCode
-                txtErrMsg.Text = AxAdvDIO1.LastErrorMessage
                 GoTo ErrHandler
             End If
 

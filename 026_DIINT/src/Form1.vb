@@ -265,8 +265,6 @@ ErrHandler:
         If IntEnabled = True Then
             bResult = AxAdvDIO1.AssignDiInterruptDiScanRange(channel, PortStart, PortCount)
             If bResult = False Then
-                txtErrCde.Text = AxAdvDIO1.LastErrorCode
-                txtErrMsg.Text = AxAdvDIO1.LastErrorMessage
                 GoTo ErrHandler
             End If
             'To set DI interrupt trigger mode

@@ -150,8 +150,6 @@ L0:
             ' is then neither set nor enabled.
             bResult = AxAdvDIO1.AssignDiPatternMatchDiScanRange(i, PortStart, PortCount)
             If (Not bResult) Then
-                txtErrCde.Text = AxAdvDIO1.LastErrorCode
-                txtErrMsg.Text = AxAdvDIO1.LastErrorMessage
                 GoTo L0
             End If
 
