@@ -893,8 +893,8 @@ namespace DIO_Button
 			{
 				// Polling stays off after a failure until a mode switch or device selection
 				// enables the timer again.
-				MessageBox.Show(axAdvDIO1.LastErrorMessage);
 				timer1.Enabled = false;
+				MessageBox.Show(axAdvDIO1.LastErrorMessage);
 			}	
 		}
 
